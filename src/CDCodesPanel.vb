@@ -33,6 +33,8 @@ Partial Class CDCodesPanel
     Friend WithEvents Label35 As System.Windows.Forms.Label
     Friend WithEvents Label34 As System.Windows.Forms.Label
 
+    Private bWasLongin As Boolean = False
+
     ''' <summary>
     ''' Both branches return True, so this panel never blocks navigation, whatever bWasLongin holds.
     ''' </summary>

@@ -15,6 +15,15 @@ Public Class FormAbout
         AddHandler TitleStrip.MouseDown, AddressOf TitleStrip_MouseDown
     End Sub
 
+    Private Sub TitleStrip_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            _isMouseDown = True
+            ' The grab point relative to the form's top-left corner; TitleStrip_MouseMove
+            ' subtracts it from the cursor.
+            _MouseOffset = New Point(MousePosition.X - Me.Location.X, MousePosition.Y - Me.Location.Y)
+        End If
+    End Sub
+
     Private Sub TitleStrip_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TitleStrip.MouseMove
         ' ---------------------------------------------------------------------------------------------------------------------------
         ' Move This Form

@@ -10,6 +10,15 @@ Partial Public Class FormClueBatteries
     End Sub
 
 
+    Private Sub TitleStrip_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            _isMouseDown = True
+            ' The grab point relative to the form's top-left corner; TitleStrip_MouseMove
+            ' subtracts it from the cursor.
+            _MouseOffset = New Point(MousePosition.X - Me.Location.X, MousePosition.Y - Me.Location.Y)
+        End If
+    End Sub
+
     ''' <summary>
     ''' The form has no border, so this drag is its only way to move. The cursor at (500,300) with
     ''' an offset of (40,10) puts the form at (460,290).

@@ -13,13 +13,13 @@ Module ModuleMC
         Dim SiteLocation As String
         Dim LockName As String
         Dim KeyCode As String
-        Dim Code As String
-        Dim CodeType As String
+        Property Code As String
+        Property CodeType As String
         Dim CheckSum As String
-        Dim StartDate As Date
+        Property StartDate As Date
         Dim ValidTimeFrom As String
         Dim ValidTimeTo As String
-        Dim NumberOfDaysOrMonths As String
+        Property NumberOfDaysOrMonths As Integer
         Dim GuestID As String
         Dim CodeID As String
         Dim CodeMarking As String
