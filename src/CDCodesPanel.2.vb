@@ -524,4 +524,174 @@ Partial Public Class CDCodesPanel
 
         End Try
     End Sub
+
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
+        Try
+            ' Same as Button3, with the facility tab's controls and types 5, 6 and 7.
+            If Trim(TextBox3.Text) = "" Or Trim(ComboBox5.Text) = "" Or Trim(ComboBox6.Text) = "" Then
+                MessageBox.Show("Please fill in all required information.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                CodeN.UserName = TextBox3.Text
+                CodeN.LockName = ComboBox5.Text
+                CodeN.SiteLocation = ComboBox6.Text
+                CodeN.StartDate = DateTimePicker8.Value.Date
+                Dim sSQL As String = "SELECT * FROM LockInf WHERE [Lock Name]='" & Replace(CodeN.LockName, "'", "''") & "' AND [Site Address]='" & Replace(CodeN.SiteLocation, "'", "''") & "'"
+                Dim tmpDT As New DataTable
+                CreateDataTable(sSQL, "LockInf", tmpDT)
+                If tmpDT.Rows.Count > 0 Then
+                    CodeN.LockModel = tmpDT.Rows(0).Item("Lock Model")
+                    CodeN.TimeZone = tmpDT.Rows(0).Item("Time Zone")
+                Else
+                    CodeN.LockModel = "-1"
+                    CodeN.TimeZone = "-1"
+                End If
+                tmpDT.Dispose()
+                If RadioButton6.Checked Then
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date).ToString
+                Else
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date).ToString
+                End If
+                If RadioButton8.Checked Then
+                    CodeN.CodeType = "7"
+                    CodeN.CodeMarking = "25"
+                    CodeN.ValidTimeFrom = "0"
+                    CodeN.ValidTimeTo = "23"
+                Else
+                    CodeN.ValidTimeFrom = IIf(CheckBox2.Checked, "0", DateTimePicker9.Value.Hour.ToString).ToString
+                    CodeN.ValidTimeTo = IIf(CheckBox2.Checked, "23", DateTimePicker10.Value.Hour.ToString).ToString
+                    CodeN.CodeType = IIf(RadioButton6.Checked, "5", "6").ToString
+                End If
+                Dim _b As Boolean = MakeCode()
+                If _b = True Then
+                    If _bHaveSameCode Then
+                        MessageBox.Show("Same access time schedule as other user. Please set different access time schedule and try again.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        DateTimePicker10.Focus()
+                        _bHaveSameCode = False
+                    Else
+                        ShowPWP()
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
+        Try
+            TextBox3.Clear()
+            RadioButton6.Checked = True
+            DateTimePicker8.Value = Now
+            DateTimePicker12.Value = Now
+            DateTimePicker9.Value = CDate("#" & Now.Date.ToShortDateString & " 08:00#")
+            DateTimePicker10.Value = CDate("#" & Now.Date.ToShortDateString & " 16:59#")
+            CheckBox2.Checked = False
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Try
+            ' Same as Button3, with the group tab's controls and types 8, 9 and 10. ComboBox7 holds
+            ' the group name and ComboBox8 its address.
+            If Trim(TextBox4.Text) = "" Or Trim(ComboBox7.Text) = "" Or Trim(ComboBox8.Text) = "" Then
+                MessageBox.Show("Please fill in all required information.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                CodeN.UserName = TextBox4.Text
+                CodeN.LockName = ComboBox7.Text
+                CodeN.SiteLocation = ComboBox8.Text
+                CodeN.StartDate = DateTimePicker14.Value.Date
+                Dim sSQL As String = "SELECT * FROM LockInf WHERE [Lock Name]='" & Replace(CodeN.LockName, "'", "''") & "' AND [Site Address]='" & Replace(CodeN.SiteLocation, "'", "''") & "'"
+                Dim tmpDT As New DataTable
+                CreateDataTable(sSQL, "LockInf", tmpDT)
+                If tmpDT.Rows.Count > 0 Then
+                    CodeN.LockModel = tmpDT.Rows(0).Item("Lock Model")
+                    CodeN.TimeZone = tmpDT.Rows(0).Item("Time Zone")
+                Else
+                    CodeN.LockModel = "-1"
+                    CodeN.TimeZone = "-1"
+                End If
+                tmpDT.Dispose()
+                If RadioButton11.Checked Then
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date).ToString
+                Else
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date).ToString
+                End If
+                If RadioButton9.Checked Then
+                    CodeN.CodeType = "10"
+                    CodeN.CodeMarking = "25"
+                    CodeN.ValidTimeFrom = "0"
+                    CodeN.ValidTimeTo = "23"
+                Else
+                    CodeN.ValidTimeFrom = IIf(CheckBox3.Checked, "0", DateTimePicker16.Value.Hour.ToString).ToString
+                    CodeN.ValidTimeTo = IIf(CheckBox3.Checked, "23", DateTimePicker15.Value.Hour.ToString).ToString
+                    CodeN.CodeType = IIf(RadioButton11.Checked, "8", "9").ToString
+                End If
+                Dim _b As Boolean = MakeCode()
+                If _b = True Then
+                    If _bHaveSameCode Then
+                        MessageBox.Show("Same access time schedule as other user. Please set different access time schedule and try again.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        DateTimePicker15.Focus()
+                        _bHaveSameCode = False
+                    Else
+                        ShowPWP()
+                    End If
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Try
+            TextBox4.Clear()
+            RadioButton11.Checked = True
+            DateTimePicker14.Value = Now
+            DateTimePicker13.Value = Now
+            DateTimePicker16.Value = CDate("#" & Now.Date.ToShortDateString & " 08:00#")
+            DateTimePicker15.Value = CDate("#" & Now.Date.ToShortDateString & " 16:59#")
+            CheckBox3.Checked = False
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Lists the booked stays of the guest tab's lock in DataGridView1.
+    ''' </summary>
+    Private Sub Button9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Try
+            If Trim(ComboBox1.Text) = "" Or Trim(ComboBox2.Text) = "" Then
+                MessageBox.Show("Please fill in all required information.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                RefreshReservedDGV(ComboBox1.Text, ComboBox2.Text)
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the new code in CDShowCodePanel. With _showcodestye False, its Back button returns to
+    ''' this panel.
+    ''' </summary>
+    Private Sub ShowPWP()
+        Try
+            Dim temp As Control = FormMain.SplitContainer1.Panel2.Controls("CDShowCodePanel")
+            If temp Is Nothing Then
+                temp = New CDShowCodePanel
+                temp.Tag = "CDShowCodePanel"
+                temp.Dock = DockStyle.Fill
+                FormMain.SplitContainer1.Panel2.Controls.Add(temp)
+            End If
+            _showcodestye = False
+            FormMain._CurrentControl.Visible = False
+            temp.Visible = True
+            FormMain._CurrentControl = temp
+        Catch ex As Exception
+
+        End Try
+    End Sub
 End Class

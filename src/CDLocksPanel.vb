@@ -659,7 +659,7 @@ Public Class CDLocksPanel
         Dim dt As DataTable
 
         Try
-            DataGridView3.DataSource = "Null"
+            DataGridView3.DataSource = Nothing
             Dim sqlstr As String = "select [SN],[Site Address],[Lock Name],[Contact],[Battery Start Date],[Master Code], [Lock Model], [Time Zone], [Used On], [Group ID] " & _
             "from LockInf"
 

@@ -149,6 +149,7 @@ Public Class FormMain
     End Sub
     Private Sub ToolStripMenuItem8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         Try
+            _ALPanelTag = 0
             Me._CurrentClickedButton.Checked = False
             Me._CurrentClickedButton = Me.TSManageLocksButton
             ' A panel already in Panel2 under this key is reused. Otherwise one is created, docked

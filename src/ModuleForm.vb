@@ -143,6 +143,7 @@ Module ModuleForm
                         End If
                     End If
                 Next
+                .Display()
             End With
             oNewMessage = Nothing
             oFolder.Display()
