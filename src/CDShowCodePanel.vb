@@ -337,6 +337,7 @@ Public Class CDShowCodePanel
     Private Sub CDShowCodePanel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Call RefreshShowCodePanel()
+            ClassPrintDGV.HookPrintButton(PrintPreviewDialog1)
             HelpProvider1.HelpNamespace = Application.StartupPath & "\eRLHELP.chm"
             HelpProvider1.SetHelpNavigator(Me, HelpNavigator.Topic)
             HelpProvider1.SetShowHelp(Me, True)

@@ -65,17 +65,23 @@ Module Program
 
     ''' <summary>
     ''' Runs the steps on the program's thread, answering every message box they show with the given
-    ''' button; gives back the boxes' caption and text, one line each.
+    ''' button and cancelling any other dialog (file, preview, about); gives back what was shown, a
+    ''' line each: a box's caption and text, or a dialog's type and title.
     ''' </summary>
     Public Function Answering(ByVal answer As DialogResult, ByVal steps As Action) As List(Of String)
         Dim shown As New List(Of String)
         OnUI(Sub()
                  Dim closer As New System.Windows.Forms.Timer With {.Interval = 50}
                  AddHandler closer.Tick, Sub()
-                                             For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                                                 Dim text As Reflection.FieldInfo = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                                 shown.Add(box.Text & ": " & CStr(text.GetValue(box)))
-                                                 box.DialogResult = answer
+                                             For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
+                                                 Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                                 If text Is Nothing Then
+                                                     shown.Add(dialog.GetType().Name & ": " & dialog.Text)
+                                                     dialog.DialogResult = DialogResult.Cancel
+                                                 Else
+                                                     shown.Add(dialog.Text & ": " & CStr(text.GetValue(dialog)))
+                                                     dialog.DialogResult = answer
+                                                 End If
                                              Next
                                          End Sub
                  closer.Start()

@@ -1,0 +1,44 @@
+<Collection("Program")>
+Public Class LoginTests
+
+    Public Sub New()
+        FreshDatabase()
+    End Sub
+
+    <Fact>
+    Public Sub LoginTakesOnlyTheStoredPasswordAndLogoutUndoesIt()
+        Assert.Equal({"Information: Please enter the user name!"}, LogIn(""))
+        Assert.Equal({"Information: The user name or password is incorrect!"}, LogIn("Admin", "x"))
+        Assert.False(calbeRa.ModuleForm._LoginStatues)
+        Assert.Empty(LogIn("Admin", ""))
+        OnUI(Sub()
+                 Assert.True(calbeRa.ModuleForm._LoginStatues)
+                 Assert.True(MainForm().TSManageLocksButton.Enabled)
+                 Assert.True(MainForm().ToolStripMenuItem16.Enabled)
+                 Assert.True(MainForm().Timer1.Enabled)
+                 MainForm().ToolStripMenuItem20.PerformClick()
+                 Assert.False(calbeRa.ModuleForm._LoginStatues)
+                 Assert.False(MainForm().TSManageLocksButton.Enabled)
+                 Assert.False(MainForm().Timer1.Enabled)
+                 Assert.Equal("CDLoginPanel", MainForm()._CurrentControl.Name)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AChangedPasswordLogsInAndTheOldOneNoLonger()
+        LogIn()
+        Dim shown As List(Of String) = Answering(DialogResult.OK, Sub()
+                                                                     MainForm().ToolStripMenuItem15.PerformClick()
+                                                                     Dim change As calbeRa.CDChangePWPanel = MainForm()._CurrentControl
+                                                                     For Each attempt As String() In {({"x", "abc", "abc"}), ({"", "abc", "abd"}), ({"", "abc", "abc"})}
+                                                                         change.TextBox1.Text = attempt(0)
+                                                                         change.TextBox2.Text = attempt(1)
+                                                                         change.TextBox3.Text = attempt(2)
+                                                                         change.Button1.PerformClick()
+                                                                     Next
+                                                                 End Sub)
+        Assert.Equal({"Information: The current password is incorrect!", "Information: The new passwords do not match!", "Information: The password has been changed!"}, shown)
+        Assert.NotEmpty(LogIn("Admin", ""))
+        Assert.Empty(LogIn("Admin", "abc"))
+    End Sub
+End Class
