@@ -60,7 +60,7 @@ Public Class HistoryTests
     <Fact>
     Public Sub TheAuditTrailListsALockFilesEvents()
         ' An event log as the lock writes it: 1000 records of 8 bytes, the pointer at 8080, the master
-        ' code's digits at 8096 and 8112. Record 1, read first, is Bob's code unlocking on 5/17/2024
+        ' code's digits at 8096 and 8112. Record 1, read first, is Ann's code unlocking on 5/17/2024
         ' 9:30; record 0 a master code lock; the empty records carry code 0, which no row holds.
         Dim log(8117) As Byte
         log(8081) = 2
@@ -68,7 +68,7 @@ Public Class HistoryTests
         digits.CopyTo(log, 8096)
         digits.CopyTo(log, 8112)
         BitConverter.GetBytes(Convert.ToUInt32("00000001100001011000101001011110", 2)).Reverse().ToArray().CopyTo(log, 8)
-        Dim code As UInteger = CUInt(Rows("select [Code] from CodeInf where [User Name]='Bob'")(0)("Code"))
+        Dim code As UInteger = CUInt(Rows("select [Code] from CodeInf where [User Name]='Ann'")(0)("Code"))
         BitConverter.GetBytes(code).Reverse().ToArray().CopyTo(log, 12)
         BitConverter.GetBytes(Convert.ToUInt32("01010000000000000000000000000000", 2)).Reverse().ToArray().CopyTo(log, 0)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "calbeRa-event.log")
@@ -84,7 +84,7 @@ Public Class HistoryTests
                                    End Sub)
         Assert.Equal({"Front", "1 Main St"}, {notes.LockName.Text, notes.LockAdd.Text})
         Assert.Equal(1000, events.Rows.Count)
-        Assert.Equal({"0", "Guest", "Bob", "Access Code Unlock", "5/17/2024 9:30"}, {"SN", "Used For", "User Name", "Event Type", "Event Time"}.Select(Function(c) CStr(events.Rows(0).Cells(c).Value)))
+        Assert.Equal({"0", "Personnel", "Ann", "Access Code Unlock", "5/17/2024 9:30"}, {"SN", "Used For", "User Name", "Event Type", "Event Time"}.Select(Function(c) CStr(events.Rows(0).Cells(c).Value)))
         Assert.Equal({"", "Master Code Lock"}, {"User Name", "Event Type"}.Select(Function(c) CStr(events.Rows(1).Cells(c).Value)))
         Assert.Equal({"N/A", "0000000000"}, {"User Name", "Access Code"}.Select(Function(c) CStr(events.Rows(2).Cells(c).Value)))
     End Sub

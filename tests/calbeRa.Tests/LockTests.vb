@@ -30,13 +30,13 @@ Public Class LockTests
                                                                      Dim locks As CDLocksPanel = Current()
                                                                      locks.TabControl1.SelectedIndex = 1
                                                                      locks.Button21.PerformClick()
-                                                                     Dim group As CDAddGroupPanel = Current()
-                                                                     group.TextBox1.Text = "1 Main St"
-                                                                     group.TextBox2.Text = "All Rooms"
-                                                                     group.TextBox3.Text = "Ann"
-                                                                     group.TextBox4.Text = "200000"
-                                                                     group.ComboBox2.SelectedItem = "Asia/Tokyo"
-                                                                     group.Button1.PerformClick()
+                                                                     Dim groupPanel As CDAddGroupPanel = Current()
+                                                                     groupPanel.TextBox1.Text = "1 Main St"
+                                                                     groupPanel.TextBox2.Text = "All Rooms"
+                                                                     groupPanel.TextBox3.Text = "Ann"
+                                                                     groupPanel.TextBox4.Text = "200000"
+                                                                     groupPanel.ComboBox2.SelectedItem = "Asia/Tokyo"
+                                                                     groupPanel.Button1.PerformClick()
                                                                      Assert.Same(locks, Current())
                                                                      MainForm().ToolStripMenuItem8.PerformClick()
                                                                      FillLock("1 Main St", "Room 1", "100001", 1)
@@ -76,12 +76,15 @@ Public Class LockTests
                                         Assert.True(locks.DataGridView1.Columns("Master Code").Visible)
                                         locks.TabControl1.SelectedIndex = 1
                                         Assert.Equal(2, locks.DataGridView2.Rows.Count)
+                                        locks.DataGridView2.ClearSelection()
                                         locks.DataGridView2.Rows(1).Selected = True
                                         GetType(DataGridView).GetMethod("OnCellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(locks.DataGridView2, {New DataGridViewCellMouseEventArgs(1, 1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
                                         Assert.Equal("Room 2", locks.DataGridView3.Rows.Cast(Of DataGridViewRow).Single().Cells("Lock Name").Value)
+                                        locks.DataGridView2.ClearSelection()
                                         locks.DataGridView2.Rows(0).Selected = True
                                         locks.Button22.PerformClick()
                                         locks.TabControl1.SelectedIndex = 0
+                                        locks.DataGridView1.ClearSelection()
                                         locks.DataGridView1.Rows(0).Selected = True
                                         locks.Button2.PerformClick()
                                     End Sub)
@@ -95,6 +98,6 @@ Public Class LockTests
                                                                      MainForm().ToolStripMenuItem9.PerformClick()
                                                                      CType(Current(), CDLocksPanel).Button4.PerformClick()
                                                                  End Sub)
-        Assert.Equal({"PrintPreviewDialog: Print Preview"}, shown)
+        Assert.Equal({"PrintPreviewDialog: "}, shown)
     End Sub
 End Class

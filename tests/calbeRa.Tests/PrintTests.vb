@@ -4,11 +4,11 @@ Imports System.Drawing.Printing
 Public Class PrintTests
 
     ''' <summary>
-    ''' The first row from the top of a page, at x = 400, in the grey of the grid's header row.
+    ''' The first row from the top of a page, at x = 150, in the grey of the grid's header row.
     ''' </summary>
     Private Shared Function HeaderTop(ByVal page As Bitmap) As Integer
         For y As Integer = 0 To page.Height - 1
-            If page.GetPixel(400, y).ToArgb() = Color.LightGray.ToArgb() Then Return y
+            If page.GetPixel(150, y).ToArgb() = Color.LightGray.ToArgb() Then Return y
         Next
         Return -1
     End Function

@@ -25,9 +25,15 @@ Public Class ProgramFixture
             Thread.Sleep(200)
             Window = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) TypeOf f Is calbeRa.FormMain AndAlso f.Visible)
         Loop
+        ' The login panel is put up by FormMain's Load, which may still be running.
+        Do While StartPanel Is Nothing AndAlso Now < deadline
+            Thread.Sleep(200)
+            OnUI(Sub()
+                     If MainForm()._CurrentControl IsNot Nothing Then StartPanel = MainForm()._CurrentControl.Name
+                 End Sub)
+        Loop
         OnUI(Sub()
                  Dim main As calbeRa.FormMain = MainForm()
-                 StartPanel = main._CurrentControl.Name
                  StartCommandsEnabled = {main.TSManageLocksButton.Enabled, main.TSManageCodesButton.Enabled, main.TSSearchNotesButton.Enabled, main.ToolStripMenuItem8.Enabled, main.ToolStripMenuItem14.Enabled, main.ToolStripMenuItem15.Enabled, main.ToolStripMenuItem20.Enabled}
              End Sub)
     End Sub
@@ -123,10 +129,10 @@ Module Program
     Public Function LogIn(Optional ByVal userName As String = "Admin", Optional ByVal password As String = "") As List(Of String)
         Return Answering(DialogResult.OK, Sub()
                                               MainForm().ToolStripMenuItem20.PerformClick()
-                                              Dim login As calbeRa.CDLoginPanel = MainForm()._CurrentControl
-                                              login.TextBox1.Text = userName
-                                              login.TextBox2.Text = password
-                                              login.Button1.PerformClick()
+                                              Dim panel As calbeRa.CDLoginPanel = MainForm()._CurrentControl
+                                              panel.TextBox1.Text = userName
+                                              panel.TextBox2.Text = password
+                                              panel.Button1.PerformClick()
                                           End Sub)
     End Function
 
