@@ -44,7 +44,8 @@ Namespace Global.Outlook
         Public Sub Display()
             Console.WriteLine("To: " & [To])
             Console.WriteLine("Subject: " & Subject)
-            Console.WriteLine(Body)
+            ' The program ends its lines with a carriage return alone, as the mail body takes them.
+            Console.WriteLine(System.Text.RegularExpressions.Regex.Replace(Body, "\r\n?", Environment.NewLine))
             For Each attachment As String In Attachments
                 Console.WriteLine("Attachment: " & attachment)
             Next
