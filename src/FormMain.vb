@@ -315,6 +315,8 @@ Public Class FormMain
                 ' The live database next to the executable is copied with overwrite on, so an
                 ' existing backup file with the same name is replaced.
                 My.Computer.FileSystem.CopyFile(Application.StartupPath + "\eRLDB.mdb", SaveFileDialog.FileName, True)
+                ' It is also kept next to the executable as eRLDBLT.mdb, the copy Restore Last Database brings back.
+                My.Computer.FileSystem.CopyFile(Application.StartupPath + "\eRLDB.mdb", Application.StartupPath + "\eRLDBLT.mdb", True)
                 MessageBox.Show("Backup database successful!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             End If
         Catch ex As Exception

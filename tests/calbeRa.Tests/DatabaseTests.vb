@@ -103,17 +103,21 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub RestoreLastDatabaseBringsBackTheLastCopyOrSaysItIsMissing()
+    Public Sub RestoreLastDatabaseBringsBackTheLastBackupOrSaysItIsMissing()
         Dim last As String = IO.Path.Combine(Application.StartupPath, "eRLDBLT.mdb")
+        Dim backup As String = IO.Path.Combine(Application.StartupPath, "Backup.mdb")
         IO.File.Delete(last)
+        IO.File.Delete(backup)
         LogIn()
         Dim shown As List(Of String) = Answering(DialogResult.Yes, Sub() MainForm().ToolStripMenuItem18.PerformClick())
         Assert.Equal({"Information: Did not find the last database!"}, shown)
         AddLock(NewLock("1 Main St", "Front", "111111"))
-        IO.File.Copy(IO.Path.Combine(Application.StartupPath, "eRLDB.mdb"), last)
-        FreshDatabase()
+        shown = Answering(DialogResult.OK, Sub() MainForm().ToolStripMenuItem16.PerformClick(), backup)
+        Assert.Equal("Information: Backup database successful!", shown.Last())
+        Assert.True(DelLock(New LockInf With {.LockName = "Front", .KeyCode = "111111"}))
         Answering(DialogResult.Yes, Sub() MainForm().ToolStripMenuItem18.PerformClick())
         IO.File.Delete(last)
+        IO.File.Delete(backup)
         Assert.Equal(1, Rows("select * from LockInf").Count)
     End Sub
 

@@ -71,19 +71,27 @@ Module Program
 
     ''' <summary>
     ''' Runs the steps on the program's thread, answering every message box they show with the given
-    ''' button and cancelling any other dialog (file, preview, about); gives back what was shown, a
-    ''' line each: a box's caption and text, or a dialog's type and title.
+    ''' button and cancelling any other dialog (file, preview, about), or, given a file name, entering
+    ''' it in a file dialog as a user types it; gives back what was shown, a line each: a box's caption
+    ''' and text, or a dialog's type and title.
     ''' </summary>
-    Public Function Answering(ByVal answer As DialogResult, ByVal steps As Action) As List(Of String)
+    Public Function Answering(ByVal answer As DialogResult, ByVal steps As Action, Optional ByVal fileName As String = Nothing) As List(Of String)
         Dim shown As New List(Of String)
         OnUI(Sub()
                  Dim closer As New System.Windows.Forms.Timer With {.Interval = 50}
                  AddHandler closer.Tick, Sub()
                                              For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible).ToList()
                                                  Dim text As Reflection.FieldInfo = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                                 ' Mono's file dialogs are forms whose "owner" is the FileDialog.
+                                                 Dim fileDialog As FileDialog = TryCast(dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(dialog), FileDialog)
                                                  If text Is Nothing Then
                                                      shown.Add(dialog.GetType().Name & ": " & dialog.Text)
-                                                     dialog.DialogResult = DialogResult.Cancel
+                                                     If fileName IsNot Nothing AndAlso fileDialog IsNot Nothing Then
+                                                         CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fileDialog), ComboBox).Text = fileName
+                                                         CType(GetType(FileDialog).GetField("openSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fileDialog), Button).PerformClick()
+                                                     Else
+                                                         dialog.DialogResult = DialogResult.Cancel
+                                                     End If
                                                  Else
                                                      shown.Add(dialog.Text & ": " & CStr(text.GetValue(dialog)))
                                                      dialog.DialogResult = answer
