@@ -525,6 +525,31 @@ Partial Public Class CDCodesPanel
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Sets CodeN's LockModel and TimeZone from the first LockInf row with its lock name and site,
+    ''' or "-1" for both when there is none, as Button3 does.
+    ''' </summary>
+    Private Sub ReadLockModelAndTimeZone()
+        CodeN.LockModel = "-1"
+        CodeN.TimeZone = "-1"
+        Dim iConnstr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\eRLDB.mdb;"
+        iConnstr = iConnstr + "Jet OLEDB:Database Password=YOUR_DB_PASSWORD"
+        Using Conn As New OleDbConnection(iConnstr)
+            Conn.Open()
+            Using Cmd As New OleDbCommand("SELECT [Lock Model], [Time Zone] FROM LockInf WHERE [Lock Name]=? AND [Site Address]=?", Conn)
+                ' OleDb binds each ? by its place; the names only tell the two apart.
+                Cmd.Parameters.AddWithValue("LockName", CodeN.LockName)
+                Cmd.Parameters.AddWithValue("SiteLocation", CodeN.SiteLocation)
+                Using Reader = Cmd.ExecuteReader()
+                    If Reader.Read() Then
+                        CodeN.LockModel = Reader("Lock Model")
+                        CodeN.TimeZone = Reader("Time Zone")
+                    End If
+                End Using
+            End Using
+        End Using
+    End Sub
+
     Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
         Try
             ' Same as Button3, with the facility tab's controls and types 5, 6 and 7.
@@ -535,17 +560,7 @@ Partial Public Class CDCodesPanel
                 CodeN.LockName = ComboBox5.Text
                 CodeN.SiteLocation = ComboBox6.Text
                 CodeN.StartDate = DateTimePicker8.Value.Date
-                Dim sSQL As String = "SELECT * FROM LockInf WHERE [Lock Name]='" & Replace(CodeN.LockName, "'", "''") & "' AND [Site Address]='" & Replace(CodeN.SiteLocation, "'", "''") & "'"
-                Dim tmpDT As New DataTable
-                CreateDataTable(sSQL, "LockInf", tmpDT)
-                If tmpDT.Rows.Count > 0 Then
-                    CodeN.LockModel = tmpDT.Rows(0).Item("Lock Model")
-                    CodeN.TimeZone = tmpDT.Rows(0).Item("Time Zone")
-                Else
-                    CodeN.LockModel = "-1"
-                    CodeN.TimeZone = "-1"
-                End If
-                tmpDT.Dispose()
+                ReadLockModelAndTimeZone()
                 If RadioButton6.Checked Then
                     CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date).ToString
                 Else
@@ -602,17 +617,7 @@ Partial Public Class CDCodesPanel
                 CodeN.LockName = ComboBox7.Text
                 CodeN.SiteLocation = ComboBox8.Text
                 CodeN.StartDate = DateTimePicker14.Value.Date
-                Dim sSQL As String = "SELECT * FROM LockInf WHERE [Lock Name]='" & Replace(CodeN.LockName, "'", "''") & "' AND [Site Address]='" & Replace(CodeN.SiteLocation, "'", "''") & "'"
-                Dim tmpDT As New DataTable
-                CreateDataTable(sSQL, "LockInf", tmpDT)
-                If tmpDT.Rows.Count > 0 Then
-                    CodeN.LockModel = tmpDT.Rows(0).Item("Lock Model")
-                    CodeN.TimeZone = tmpDT.Rows(0).Item("Time Zone")
-                Else
-                    CodeN.LockModel = "-1"
-                    CodeN.TimeZone = "-1"
-                End If
-                tmpDT.Dispose()
+                ReadLockModelAndTimeZone()
                 If RadioButton11.Checked Then
                     CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date).ToString
                 Else

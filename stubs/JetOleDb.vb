@@ -68,6 +68,10 @@ Namespace Global.System.Data.OleDb
             Return Sqlite.ExecuteScalar()
         End Function
 
+        Public Function ExecuteReader() As SqliteDataReader
+            Return Sqlite.ExecuteReader()
+        End Function
+
         ''' <summary>
         ''' Jet turns text written into a Date/Time column into a date; SQLite keeps the text. So after
         ''' an INSERT or UPDATE, text in the table's DATETIME columns that is not yet in the ISO form

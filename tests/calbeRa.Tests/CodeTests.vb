@@ -71,8 +71,8 @@ Public Class CodeTests
 
     <Fact>
     Public Sub EachTabMakesItsCodeAndShowsTheLetterWhichMailsAndGoesBack()
-        ModuleODB.AddLock(NewLock("2 Pool Rd", "Pool", "222222", "1"))
-        ModuleODB.AddLock(NewLock("3 Group Rd", "All Rooms", "333333", "2", 999999))
+        ModuleODB.AddLock(NewLock("2 Pool Rd", "North's Pool", "222222", "1"))
+        ModuleODB.AddLock(NewLock("North's Estate", "All Rooms", "333333", "2", 999999))
         LogIn()
         Dim mail As New IO.StringWriter
         Dim output As IO.TextWriter = Console.Out
@@ -94,6 +94,7 @@ Public Class CodeTests
                                         Assert.Equal("Ann", guest.DataGridView1.Rows(0).Cells("Guest").Value)
                                     End Sub)
         Assert.Equal({"0", "2", "5", "8"}, Rows("select [Code Type] from CodeInf order by [SN]").Cast(Of DataRow).Select(Function(r) r("Code Type")))
+        Assert.Equal({"Asia/Tokyo", "Asia/Tokyo", "Asia/Tokyo", "Asia/Tokyo"}, Rows("select [Time Zone] from CodeInf").Cast(Of DataRow).Select(Function(r) r("Time Zone")))
         Assert.Contains("Dear Ann,", mail.ToString)
         Assert.Contains(CodeN.Code, mail.ToString)
     End Sub
