@@ -62,7 +62,8 @@ Partial Public Class CDCodesPanel
                 Label34.Visible = True
                 Label35.Visible = True
                 ' DateTimePicker moves its Value into a new Min/Max range, so an end date picked
-                ' earlier is pulled to the nearest bound.
+                ' earlier is pulled to the nearest bound. MinDate drops first, as in RadioButton3.
+                DateTimePicker2.MinDate = CDate("#1753-1-1#")
                 DateTimePicker2.MaxDate = DateAdd(DateInterval.DayOfYear, 31, DateTimePicker1.Value)
                 DateTimePicker2.MinDate = DateTimePicker1.Value
             End If

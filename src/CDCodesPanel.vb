@@ -147,10 +147,8 @@ Partial Class CDCodesPanel
                     ' A stay ends on its End Date at ValidTimeTo with ":59" appended; the start
                     ' below gets ":00".
                     etime8 = CDate("#" & dtbl.Rows(i).Item("End Date").ToShortDateString & " " & dtbl.Rows(i).Item("ValidTimeTo").ToString & ":59#")
-                    ' DateDiff in hours counts hour boundaries, not elapsed time. With an end of
-                    ' 14:30:59, a Now of 13:50 gives -1 and the stay is listed, but a Now of 14:10
-                    ' gives 0 and it is left out.
-                    If DateDiff(DateInterval.Hour, etime8, Now) < 0 Then
+                    ' A stay is listed until its end time has passed.
+                    If DateDiff(DateInterval.Second, etime8, Now) < 0 Then
                         stime8 = CDate("#" & dtbl.Rows(i).Item("Start Date").ToShortDateString & " " & dtbl.Rows(i).Item("ValidTimeFrom").ToString & ":00#")
                         DataGridView1.Rows.Add(New String() {Format(stime8, "M\/d\/yyyy H:mm"), Format(etime8, "M\/d\/yyyy H:mm"), CStr(dtbl.Rows(i).Item("User Name"))})
                     End If
@@ -230,23 +228,24 @@ Partial Class CDCodesPanel
 
     Private Sub CDCodesPanel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
-            ' This runs on every repaint, so focus and the help topic are set again each time the
-            ' panel redraws. Tab 3 shares the Personnel topic with tab 1.
+            ' This runs on every repaint, so the help topic is set again each time the panel
+            ' redraws; the holder box takes the focus only when no control of the panel has it.
+            ' Tab 3 shares the Personnel topic with tab 1.
             Select Case _codepaneltype
                 Case 0
-                    TextBox1.Focus()
+                    If Not ContainsFocus Then TextBox1.Focus()
                     HelpProvider1.SetHelpKeyword(Me, "Used for Guest.htm")
                 Case 1
-                    TextBox2.Focus()
+                    If Not ContainsFocus Then TextBox2.Focus()
                     HelpProvider1.SetHelpKeyword(Me, "Used for Personnel.htm")
                 Case 2
-                    TextBox3.Focus()
+                    If Not ContainsFocus Then TextBox3.Focus()
                     HelpProvider1.SetHelpKeyword(Me, "Used for Facility.htm")
                 Case 3
-                    TextBox4.Focus()
+                    If Not ContainsFocus Then TextBox4.Focus()
                     HelpProvider1.SetHelpKeyword(Me, "Used for Personnel.htm")
                 Case Else
-                    TextBox1.Focus()
+                    If Not ContainsFocus Then TextBox1.Focus()
                     HelpProvider1.SetHelpKeyword(Me, "Used for Guest.htm")
             End Select
 

@@ -36,6 +36,16 @@ Public Class CDNotesPanel
         End If
     End Function
 
+    ''' <summary>
+    ''' The time now in the zone with the given Id, or local time when no zone has that Id.
+    ''' </summary>
+    Private Function ZoneNow(ByVal zoneId As String) As Date
+        For Each zone As TimeZoneInfo In timeZoneInfos
+            If zone.Id = zoneId Then Return zone.CurrentTime
+        Next
+        Return Now
+    End Function
+
     Private Sub RefreshNotesPanel(ByVal LockName As String, ByVal Address As String)
 
         Try
@@ -128,10 +138,10 @@ Public Class CDNotesPanel
                             _endDate = DateAdd(DateInterval.DayOfYear, 1, _endDate)
                         End If
                     End If
-                    ' Only this path compares against the row's zone. The Paint, header-click and
-                    ' delete paths use local Now. If no zone has matched yet, Tzi is Nothing and
-                    ' the exception ends the refresh in the empty Catch, after binding but before
-                    ' the buttons are set.
+                    ' The Paint, header-click and delete paths compare against the row's zone too,
+                    ' through ZoneNow. If no zone has matched yet, Tzi is Nothing and the exception
+                    ' ends the refresh in the empty Catch, after binding but before the buttons are
+                    ' set.
                     If DateDiff(DateInterval.Hour, Me.Tzi.CurrentTime, _endDate) < 0 Then
                         Me.DataGridView1.Rows(_Row).DefaultCellStyle.BackColor = Color.LightPink
                         _showTag = True
@@ -230,8 +240,8 @@ Public Class CDNotesPanel
     End Sub
 
     ''' <summary>
-    ''' This re-applies the expiry highlight against local Now. It only adds pink and never clears
-    ''' it.
+    ''' This re-applies the expiry highlight against the time in each row's zone. It only adds pink
+    ''' and never clears it.
     ''' </summary>
     Private Sub CDNotesPanel_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Try
@@ -243,7 +253,7 @@ Public Class CDNotesPanel
                             _endDate = DateAdd(DateInterval.DayOfYear, 1, _endDate)
                         End If
                     End If
-                    If DateDiff(DateInterval.Hour, Now, _endDate) < 0 Then
+                    If DateDiff(DateInterval.Hour, ZoneNow(Me.DataGridView1.Rows(_Row).Cells("Time Zone").Value.ToString), _endDate) < 0 Then
                         Me.DataGridView1.Rows(_Row).DefaultCellStyle.BackColor = Color.LightPink
                     End If
                 Next
@@ -389,8 +399,9 @@ Public Class CDNotesPanel
             If result = DialogResult.Yes Then
                 Me.BackgroundWorker1.WorkerSupportsCancellation = True
                 ' A second click while the worker is busy makes RunWorkerAsync throw, and the
-                ' empty Catch absorbs it.
-                Me.BackgroundWorker1.RunWorkerAsync()
+                ' empty Catch absorbs it. The worker gets a copy of the listed rows with the lock
+                ' and site of the last refresh, so a refresh while it runs changes nothing it reads.
+                Me.BackgroundWorker1.RunWorkerAsync(New Object() {CType(Me.DataGridView1.DataSource, DataTable).Copy, _LockN, _SiteL})
                 Me.ProgressBar1.Visible = True
                 Me.ProgressBar1.Style = ProgressBarStyle.Marquee
             End If
@@ -400,21 +411,23 @@ Public Class CDNotesPanel
     End Sub
 
     ''' <summary>
-    ''' Rows are judged expired against local Now and deleted using the lock and site captured at
-    ''' the last refresh. CompactDB runs once after the loop, whether or not anything was deleted.
+    ''' The rows handed over by Button4 are judged expired against the time in each row's zone and
+    ''' deleted using the lock and site captured at the last refresh. CompactDB runs once after the
+    ''' loop, whether or not anything was deleted.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Try
-            If Me.DataGridView1.Rows.Count > 0 Then
-                For _Row As Integer = 0 To Me.DataGridView1.Rows.Count - 1
-                    Dim _endDate As Date = "#" + CType(Me.DataGridView1.Rows(_Row).Cells("End Date").Value, Date).ToShortDateString + " " + Me.DataGridView1.Rows(_Row).Cells("ValidTimeTo").Value.ToString + ":00#"
-                    If Me.DataGridView1.Rows(_Row).Cells("ValidTimeTo").Value.ToString = "0" Or CInt(Me.DataGridView1.Rows(_Row).Cells("ValidTimeTo").Value) < CInt(Me.DataGridView1.Rows(_Row).Cells("ValidTimeFrom").Value) Then
-                        If Me.DataGridView1.Rows(_Row).Cells("Used For").Value <> "Guest" Then
+            Dim _rows As DataRowCollection = e.Argument(0).Rows
+            If _rows.Count > 0 Then
+                For _Row As Integer = 0 To _rows.Count - 1
+                    Dim _endDate As Date = "#" + CType(_rows(_Row)("End Date"), Date).ToShortDateString + " " + _rows(_Row)("ValidTimeTo").ToString + ":00#"
+                    If _rows(_Row)("ValidTimeTo").ToString = "0" Or CInt(_rows(_Row)("ValidTimeTo")) < CInt(_rows(_Row)("ValidTimeFrom")) Then
+                        If _rows(_Row)("Used For") <> "Guest" Then
                             _endDate = DateAdd(DateInterval.DayOfYear, 1, _endDate)
                         End If
                     End If
-                    If DateDiff(DateInterval.Hour, Now, _endDate) < 0 Then
-                        DelCode(_LockN, _SiteL, Me.DataGridView1.Rows(_Row).Cells("SN").Value.ToString)
+                    If DateDiff(DateInterval.Hour, ZoneNow(_rows(_Row)("Time Zone").ToString), _endDate) < 0 Then
+                        DelCode(e.Argument(1), e.Argument(2), _rows(_Row)("SN").ToString)
                     End If
                 Next
                 CompactDB()
@@ -461,7 +474,7 @@ Public Class CDNotesPanel
                             _endDate = DateAdd(DateInterval.DayOfYear, 1, _endDate)
                         End If
                     End If
-                    If DateDiff(DateInterval.Hour, Now, _endDate) < 0 Then
+                    If DateDiff(DateInterval.Hour, ZoneNow(Me.DataGridView1.Rows(_Row).Cells("Time Zone").Value.ToString), _endDate) < 0 Then
 
                         Me.DataGridView1.Rows(_Row).DefaultCellStyle.BackColor = Color.LightPink
                     End If
@@ -474,9 +487,8 @@ Public Class CDNotesPanel
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Try
-            ' The dialog result is not checked. On Cancel, FileName keeps its last value, which is
-            ' "OpenFileDialog1" before any file was chosen, and that path is read below.
-            Me.OpenFileDialog1.ShowDialog()
+            ' A cancelled dialog leaves the path box, the lock boxes and the grid as they were.
+            If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim vFile As String = Me.OpenFileDialog1.FileName.ToString
             Me.FileBox.Text = vFile
 
@@ -490,8 +502,8 @@ Public Class CDNotesPanel
             FileClose(fnumb)
             ' Six bytes are joined as decimal numbers with no separator, so bytes 1,2,3,4,5,6 give
             ' "123456". The string is matched against Master Code. A file shorter than 8118 bytes
-            ' throws in these two lines. The empty Catch then leaves the grid and lock boxes as
-            ' they were, but FileBox already shows the new path.
+            ' throws in these two lines. The Catch then shows the error and leaves the grid and
+            ' lock boxes as they were, but FileBox already shows the new path.
             vTmp1 = vBuff(8096) & vBuff(8097) & vBuff(8098) & vBuff(8099) & vBuff(8100) & vBuff(8101)
             vTmp2 = vBuff(8112) & vBuff(8113) & vBuff(8114) & vBuff(8115) & vBuff(8116) & vBuff(8117)
 
@@ -633,7 +645,7 @@ Public Class CDNotesPanel
             Me.DataGridView2.Focus()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
     End Sub
 

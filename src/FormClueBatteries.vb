@@ -75,16 +75,17 @@ Partial Public Class FormClueBatteries
             If tbl.Rows.Count > 0 Then
 
                 For i = 0 To tbl.Rows.Count - 1
-                    ' A null or non-date value makes CDate throw, which ends the loop; rows
-                    ' already added stay in the grid.
+                    ' A lock without a start date can't be judged and is passed over; an empty
+                    ' address, name or contact shows as a blank cell.
+                    If IsDBNull(tbl.Rows(i).Item("Battery Start Date")) Then Continue For
                     start_date = CDate(tbl.Rows(i).Item("Battery Start Date"))
                     ' DateDiff by month counts calendar month boundaries crossed, not full months
                     ' elapsed, so a lock started on a month's last day is listed once the twelfth
                     ' following month begins, a day short of a year.
                     If DateDiff(DateInterval.Month, start_date, Now()) >= 12 Then
-                        DataGridView1.Rows.Add(CStr(tbl.Rows(i).Item("Site Address")), _
-                                                CStr(tbl.Rows(i).Item("Lock Name")), _
-                                                CStr(tbl.Rows(i).Item("Contact")), _
+                        DataGridView1.Rows.Add(tbl.Rows(i).Item("Site Address").ToString, _
+                                                tbl.Rows(i).Item("Lock Name").ToString, _
+                                                tbl.Rows(i).Item("Contact").ToString, _
                                                 Format(start_date, "M\/d\/yyyy"))
                     End If
                 Next

@@ -96,26 +96,28 @@ Public Class FormMain
             ' would stay checked.
             Me._CurrentClickedButton.Checked = False
             _CurrentClickedButton = clickedbutton
-            Dim _selectedControl As Control = SplitContainer1.Panel2.Controls.Item(_selectedTag)
-            Select Case _selectedTag
-                ' Once the user has signed in, the login button opens the change-password panel.
-                ' Logging out sets its Tag back to CDLoginPanel.
-                Case "CDLoginPanel"
-                    _selectedControl = New CDChangePWPanel()
-                    _selectedControl.Tag = "CDChangePWPPanel"
-                Case "CDLocksPanel"
-                    _selectedControl = New CDLocksPanel()
-                    _selectedControl.Tag = "CDLocksPanel"
-                Case "CDCodesPanel"
-                    _selectedControl = New CDCodesPanel()
-                    _selectedControl.Tag = "CDCodesPanel"
-                Case "CDNotesPanel"
-                    _selectedControl = New CDNotesPanel()
-                    _selectedControl.Tag = "CDNotesPanel"
-            End Select
-            _selectedControl.Dock = System.Windows.Forms.DockStyle.Fill
+            ' Once the user has signed in, the login button opens the change-password panel.
+            ' Logging out sets its Tag back to CDLoginPanel. A panel already in Panel2 is reused.
+            Dim _selectedControl As Control = SplitContainer1.Panel2.Controls.Item(If(_selectedTag = "CDLoginPanel", "CDChangePWPanel", _selectedTag))
+            If _selectedControl Is Nothing Then
+                Select Case _selectedTag
+                    Case "CDLoginPanel"
+                        _selectedControl = New CDChangePWPanel()
+                        _selectedControl.Tag = "CDChangePWPPanel"
+                    Case "CDLocksPanel"
+                        _selectedControl = New CDLocksPanel()
+                        _selectedControl.Tag = "CDLocksPanel"
+                    Case "CDCodesPanel"
+                        _selectedControl = New CDCodesPanel()
+                        _selectedControl.Tag = "CDCodesPanel"
+                    Case "CDNotesPanel"
+                        _selectedControl = New CDNotesPanel()
+                        _selectedControl.Tag = "CDNotesPanel"
+                End Select
+                _selectedControl.Dock = System.Windows.Forms.DockStyle.Fill
 
-            Me.SplitContainer1.Panel2.Controls.Add(_selectedControl)
+                Me.SplitContainer1.Panel2.Controls.Add(_selectedControl)
+            End If
             Me._CurrentClickedButton.Checked = True
             ' The old panel is hidden before _CurrentControl moves to the new one. If the order
             ' were reversed, the previous panel would stay visible underneath.
@@ -456,7 +458,9 @@ Public Class FormMain
                 ' input itself, so logout can come up to one timer interval after five minutes.
                 ' For example, if StopTime is 1,000,500, the logout fires on the first Tick at or
                 ' after 1,300,500.
-                CIT = (GetTickCount - StopTime)
+                ' The tick count wraps past Integer's range after 24.9 days of uptime, so the
+                ' difference is taken in Long and kept to 32 bits, as the count itself is.
+                CIT = (CLng(GetTickCount) - StopTime) And &HFFFFFFFFL
                 ' 300000 ms is five minutes.
                 If CIT >= 300000 Then
                     ' PerformClick runs the same logout handler as the menu item.

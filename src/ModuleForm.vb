@@ -124,7 +124,8 @@ Module ModuleForm
             End If
             Dim oMapi, oFolder, oNewMessage As Object
             oMapi = myOlApp.GetNameSpace("MAPI")
-            oFolder = oMapi.GetDefaultFolder(0)
+            ' 6 is the Inbox.
+            oFolder = oMapi.GetDefaultFolder(6)
             oFolder.Display()
             ' CreateItem(0) creates a mail item.
             oNewMessage = myOlApp.CreateItem(0)
@@ -184,7 +185,8 @@ Module ModuleForm
             If dtBattery.Rows.Count > 0 Then
                 Over24m = False
                 For i As Integer = 0 To dtBattery.Rows.Count - 1
-                    ' A null start date cannot convert to Date and goes to the Catch below.
+                    ' A lock without a start date can't be judged and is passed over.
+                    If IsDBNull(dtBattery.Rows(i).Item("Battery Start Date")) Then Continue For
                     BatteryDate = dtBattery.Rows(i).Item("Battery Start Date")
                     ' Rows with Group ID 999999 are never checked for battery age.
                     If dtBattery.Rows(i).Item("Group ID") <> 999999 Then

@@ -464,8 +464,8 @@ Module ModuleMC
     ''' <summary>
     ''' Fills the ByRef values with the start date, hours and day count to encode, shifted back one
     ''' hour when the window lies in daylight saving time. Sets CodeN.DST to "1" only when a daily
-    ''' or monthly window can't be shifted as a whole. On an exception the entered start date and
-    ''' hours come back and DST is "0".
+    ''' or monthly window can't be shifted as a whole. On an exception the entered start date, hours
+    ''' and day count come back and DST is "0".
     ''' </summary>
     Public Function ReviseDST(ByRef StartDate As Date, ByRef ValidTimeFrom As String, ByRef ValidTimeTO As String, ByRef NumberOfDays As String) As Boolean
         Try
@@ -498,7 +498,9 @@ Module ModuleMC
                     StartDateReVise = Date.Parse(strCodeNStartDate, System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                     Dim strCodeNEndDate As String = "#" & Format(DateAdd(DateInterval.DayOfYear, CDbl(CodeN.NumberOfDaysOrMonths), CodeN.StartDate), "M\/d\/yyyy") & " " & CodeN.ValidTimeTo & ":00#"
                     EndDateReVise = Date.Parse(strCodeNEndDate, System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
-                    If Tzi.IfDaylightSavingTime(StartDateReVise) Then
+                    ' A 31-day stay from 0:00 can't take the day the shift adds (the count has
+                    ' 5 bits), so it keeps its start and begins an hour late.
+                    If Tzi.IfDaylightSavingTime(StartDateReVise) And Not (CodeN.ValidTimeFrom = "0" And CInt(NumberOfDays) >= 31) Then
                         StartDateReVise = DateAdd(DateInterval.Hour, -1, StartDateReVise)
                         StartDate = StartDateReVise.Date
                         ValidTimeFrom = CStr(StartDateReVise.Hour)
@@ -635,6 +637,7 @@ Module ModuleMC
             StartDate = CodeN.StartDate
             ValidTimeFrom = CodeN.ValidTimeFrom
             ValidTimeTO = CodeN.ValidTimeTo
+            NumberOfDays = CodeN.NumberOfDaysOrMonths
             CodeN.DST = "0"
             MessageBox.Show("ReviseDST Error:" & ex.Message.ToString, "Error", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error, _

@@ -275,7 +275,7 @@ Module ModuleODB
                     sSQL = "SELECT * FROM CodeInf WHERE [Lock Name]='" & SqlText(OldName) & "' AND [Site Address]='" & SqlText(OldAddress) & "'"
                     CreateDataTable(sSQL, "CodeInf", data)
                     If data.Rows.Count >= 1 Then
-                        sSQL = "UPDATE CodeInf SET [Site Address]='" & SqlText(Lock.SiteLocation) & "',[Lock Name]='" & SqlText(Lock.LockName) & "',[Lock Model]='" & SqlText(Lock.LockModel) & "',[Time Zone]='" & SqlText(Lock.TimeZone) & "' WHERE [Lock Name]='" & SqlText(OldName) & "' AND [Site Address]='" & SqlText(OldAddress) & "'"
+                        sSQL = "UPDATE CodeInf SET [Site Address]='" & SqlText(Lock.SiteLocation) & "',[Lock Name]='" & SqlText(Lock.LockName) & "',[Master Code]='" & SqlText(Lock.KeyCode) & "',[Lock Model]='" & SqlText(Lock.LockModel) & "',[Time Zone]='" & SqlText(Lock.TimeZone) & "' WHERE [Lock Name]='" & SqlText(OldName) & "' AND [Site Address]='" & SqlText(OldAddress) & "'"
                         If DBOperate(sSQL) Then
                             Return True
                         Else

@@ -36,6 +36,23 @@ Public Class BatteryTests
     End Sub
 
     <Fact>
+    Public Sub LocksWithoutABatteryDateArePassedOverAndEmptyContactsShowBlank()
+        For Each lock As ModuleODB.LockInf In {NewLock("3 Hill Rd", "Gate", "333333"), NewLock("1 Main St", "Front", "111111"), NewLock("2 Side St", "Back", "222222")}
+            lock.ServiceDate = Today.AddMonths(-25)
+            ModuleODB.AddLock(lock)
+        Next
+        ModuleODB.DBOperate("UPDATE LockInf SET [Contact]=NULL")
+        ModuleODB.DBOperate("UPDATE LockInf SET [Battery Start Date]=NULL WHERE [SN]=(SELECT MIN([SN]) FROM LockInf)")
+        Dim listed As IEnumerable(Of String) = Nothing
+        Answering(DialogResult.OK, Sub()
+                                       ModuleForm.CheckBattery()
+                                       listed = Reminder().DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Lock Name").Value & "/" & r.Cells("Contact").Value)).ToList()
+                                       Reminder().Close()
+                                   End Sub)
+        Assert.Equal({"Front/", "Back/"}, listed)
+    End Sub
+
+    <Fact>
     Public Sub TheReminderAfterLoginMarksTheSelectedLocksReplaced()
         Dim lock As ModuleODB.LockInf = NewLock("1 Main St", "Front", "111111")
         lock.ServiceDate = Today.AddMonths(-25)

@@ -58,6 +58,22 @@ Public Class CodeTests
     End Function
 
     <Fact>
+    Public Sub TheGuestTabKeepsTheFocusWhereTheUserPutsItAndItsRangedEndWithin31Days()
+        LogIn()
+        OnUI(Sub()
+                 MainForm().ToolStripMenuItem11.PerformClick()
+                 Dim codes As CDCodesPanel = MainForm()._CurrentControl
+                 codes.DateTimePicker1.Focus()
+                 codes.Refresh()
+                 Assert.True(codes.DateTimePicker1.Focused)
+                 codes.RadioButton2.Checked = True
+                 codes.DateTimePicker1.Value = Today.AddDays(-10)
+                 codes.RadioButton1.Checked = True
+                 Assert.Equal({Today.AddDays(-10), Today.AddDays(21)}, {codes.DateTimePicker2.MinDate.Date, codes.DateTimePicker2.MaxDate.Date})
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EachTabRefusesAnEmptyHolderName()
         LogIn()
         Dim shown As List(Of String) = Answering(DialogResult.OK, Sub()

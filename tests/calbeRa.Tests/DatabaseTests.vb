@@ -24,7 +24,7 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
-    Public Sub EditLockChecksOtherLocksOnlyAndCarriesTheCodesOverToTheNewName()
+    Public Sub EditLockChecksOtherLocksOnlyAndCarriesTheCodesOverToTheNewNameAndMasterCode()
         AddLock(NewLock("1 Main St", "Front", "111111"))
         AddLock(NewLock("1 Main St", "Back", "222222"))
         AddCodeFor("Front", "1 Main St", "0000000001")
@@ -38,11 +38,11 @@ Public Class DatabaseTests
                                        front.LockName = "Side"
                                        front.KeyCode = "222222"
                                        results.Add(EditLock(front))
-                                       front.KeyCode = "111111"
+                                       front.KeyCode = "333333"
                                        results.Add(EditLock(front))
                                    End Sub)
         Assert.Equal({True, False, False, True}, results)
-        Assert.Equal("Side", Rows("select [Lock Name] from CodeInf")(0)("Lock Name"))
+        Assert.Equal({"Side", "333333"}, {Rows("select [Lock Name] from CodeInf")(0)("Lock Name"), Rows("select [Master Code] from CodeInf")(0)("Master Code")})
         Assert.Equal(1, Rows("select * from LockInf where [Lock Name]='Side'").Count)
     End Sub
 

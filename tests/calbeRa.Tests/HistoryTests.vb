@@ -42,11 +42,24 @@ Public Class HistoryTests
     End Sub
 
     <Fact>
-    Public Sub DeleteExpiredCodesRemovesOnlyThem()
+    Public Sub DeleteExpiredCodesRemovesOnlyThoseExpiredOnTheirLocksClock()
+        ' Pago Pago keeps UTC-11: Cy's stay there ends three hours from now on its clocks, hours ago
+        ' on this machine's.
+        Dim ends As Date = System.TimeZoneInfo.ConvertTimeBySystemTimeZoneId(Date.UtcNow, "Pacific/Pago_Pago").AddHours(3)
+        ModuleMC.CodeN = New ModuleMC.CodeInf With {.UserName = "Cy", .LockName = "Front", .SiteLocation = "1 Main St", .StartDate = ends.Date, .ValidTimeFrom = "0", .ValidTimeTo = ends.Hour.ToString, .CodeType = "0", .LockModel = "0", .TimeZone = "Pacific/Pago_Pago"}
+        Assert.True(ModuleMC.MakeCode())
+        ' Enough expired codes that the deletion still runs when another site is chosen.
+        For day As Integer = 4 To 40
+            AddOneTimeCode("Front", "1 Main St", "Ann", Today.AddDays(-day))
+        Next
         Dim notes As CDNotesPanel = Nothing
         Answering(DialogResult.Yes, Sub()
                                         notes = OpenHistory()
+                                        notes.Refresh()
+                                        Assert.Equal({"Ann"}, notes.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.DefaultCellStyle.BackColor = Color.LightPink).Select(Function(r) r.Cells("User Name").Value).Distinct())
                                         notes.Button4.PerformClick()
+                                        ' Another site chosen while the codes are being deleted.
+                                        notes.ComboBox2.SelectedItem = "2 Side St"
                                     End Sub)
         Dim busy As Boolean = True
         For i As Integer = 1 To 100
@@ -54,7 +67,7 @@ Public Class HistoryTests
             OnUI(Sub() busy = notes.BackgroundWorker1.IsBusy OrElse notes.ProgressBar1.Visible)
             If Not busy Then Exit For
         Next
-        Assert.Equal("Bob", Rows("select [User Name] from CodeInf").Cast(Of DataRow).Single()("User Name"))
+        Assert.Equal({"Bob", "Cy"}, Rows("select [User Name] from CodeInf order by [User Name]").Cast(Of DataRow).Select(Function(r) r("User Name")))
     End Sub
 
     <Fact>
@@ -78,10 +91,9 @@ Public Class HistoryTests
         Answering(DialogResult.OK, Sub()
                                        notes = OpenHistory()
                                        notes.TabControl1.SelectedIndex = 1
-                                       notes.OpenFileDialog1.FileName = file
                                        notes.Button5.PerformClick()
                                        events = notes.DataGridView2
-                                   End Sub)
+                                   End Sub, file)
         Assert.Equal({"Front", "1 Main St"}, {notes.LockName.Text, notes.LockAdd.Text})
         Assert.Equal(1000, events.Rows.Count)
         Assert.Equal({"0", "Personnel", "Ann", "Access Code Unlock", "5/17/2024 9:30"}, {"SN", "Used For", "User Name", "Event Type", "Event Time"}.Select(Function(c) CStr(events.Rows(0).Cells(c).Value)))

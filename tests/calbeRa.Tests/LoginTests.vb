@@ -25,6 +25,21 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub EachToolbarButtonShowsItsOnePanel()
+        LogIn()
+        OnUI(Sub()
+                 Dim main As calbeRa.FormMain = MainForm()
+                 Dim shown As New List(Of Control)
+                 For Each button As ToolStripButton In {main.TSManageLocksButton, main.TSSearchNotesButton, main.TSLoginButton, main.TSManageLocksButton, main.TSSearchNotesButton, main.TSLoginButton}
+                     GetType(ToolStripItem).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(button, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                     shown.Add(main._CurrentControl)
+                 Next
+                 Assert.Equal({"CDLocksPanel", "CDNotesPanel", "CDChangePWPanel"}, shown.Take(3).Select(Function(c) c.Name))
+                 Assert.Equal(shown.Take(3), shown.Skip(3))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AChangedPasswordLogsInAndTheOldOneNoLonger()
         LogIn()
         Dim shown As List(Of String) = Answering(DialogResult.OK, Sub()

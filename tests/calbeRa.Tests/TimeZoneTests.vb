@@ -3,7 +3,7 @@ Imports calbeRa.ModuleMC
 Public Class TimeZoneTests
 
     ''' <summary>
-    ''' ReviseDST on a personnel code (types 2 and 3) of the given zone; gives back the start date,
+    ''' ReviseDST on a code of the given type and zone; gives back the start date,
     ''' hours and DST mark that the code is made with.
     ''' </summary>
     Private Function Revise(ByVal zone As String, ByVal codeType As String, ByVal start As Date, ByVal days As Integer, ByVal fromHour As String, ByVal toHour As String) As String
@@ -27,6 +27,11 @@ Public Class TimeZoneTests
     <Fact>
     Public Sub AWholeDayWindowIsLeftAlone()
         Assert.Equal("10/30/2027 0-23 DST 0", Revise("America/New_York", "2", #10/30/2027#, 10, "0", "23"))
+    End Sub
+
+    <Fact>
+    Public Sub AThirtyOneDayGuestStayFromMidnightKeepsItsStartRatherThanTakeAThirtySecondDay()
+        Assert.Equal("7/5/2027 0-15 DST 0", Revise("America/New_York", "0", #7/5/2027#, 31, "0", "16"))
     End Sub
 
     <Fact>
