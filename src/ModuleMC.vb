@@ -500,7 +500,7 @@ Module ModuleMC
                     EndDateReVise = Date.Parse(strCodeNEndDate, System.Globalization.CultureInfo.CreateSpecificCulture("en-US"))
                     ' A 31-day stay from 0:00 can't take the day the shift adds (the count has
                     ' 5 bits), so it keeps its start and begins an hour late.
-                    If Tzi.IfDaylightSavingTime(StartDateReVise) And Not (CodeN.ValidTimeFrom = "0" And CInt(NumberOfDays) >= 31) Then
+                    If Tzi.IsDaylightSavingTime(StartDateReVise) And Not (CodeN.ValidTimeFrom = "0" And CInt(NumberOfDays) >= 31) Then
                         StartDateReVise = DateAdd(DateInterval.Hour, -1, StartDateReVise)
                         StartDate = StartDateReVise.Date
                         ValidTimeFrom = CStr(StartDateReVise.Hour)
@@ -513,7 +513,7 @@ Module ModuleMC
                         ValidTimeFrom = CodeN.ValidTimeFrom
                     End If
 
-                    If Tzi.IfDaylightSavingTime(EndDateReVise) Then
+                    If Tzi.IsDaylightSavingTime(EndDateReVise) Then
                         EndDateReVise = DateAdd(DateInterval.Hour, -1, EndDateReVise)
                         ValidTimeTO = CStr(EndDateReVise.Hour)
                         ' An end at 0:00 that moves to 23:00 of the previous day takes one day
@@ -540,7 +540,7 @@ Module ModuleMC
 
                     ' The whole daily window moves back one hour only when both ends fall in
                     ' daylight saving time.
-                    If Tzi.IfDaylightSavingTime(StartDateReVise) And Tzi.IfDaylightSavingTime(EndDateReVise) Then
+                    If Tzi.IsDaylightSavingTime(StartDateReVise) And Tzi.IsDaylightSavingTime(EndDateReVise) Then
                         StartDateReVise = DateAdd(DateInterval.Hour, -1, StartDateReVise)
                         StartDate = StartDateReVise.Date
                         ValidTimeFrom = CStr(StartDateReVise.Hour)
@@ -548,7 +548,7 @@ Module ModuleMC
                         EndDateReVise = DateAdd(DateInterval.Hour, -1, EndDateReVise)
                         ValidTimeTO = CStr(EndDateReVise.Hour)
                         CodeN.DST = "0"    '代表下半段已無需要修正
-                    ElseIf Tzi.IfDaylightSavingTime(StartDateReVise) Or Tzi.IfDaylightSavingTime(EndDateReVise) Then
+                    ElseIf Tzi.IsDaylightSavingTime(StartDateReVise) Or Tzi.IsDaylightSavingTime(EndDateReVise) Then
                         ' A 0 to 23 window covers the full day, so shifting it changes nothing and
                         ' no warning is needed.
                         If CodeN.ValidTimeFrom = "0" And CodeN.ValidTimeTo = "23" Then
@@ -587,7 +587,7 @@ Module ModuleMC
 
                         Dim beforeChanges As System.Globalization.DaylightTime = Tzi.GetDaylightChanges(StartDateReVise.Year)
                         Dim afterChanges As System.Globalization.DaylightTime = Tzi.GetDaylightChanges(EndDateReVise.Year)
-                        Dim isDaylightSaving As Boolean = Tzi.IfDaylightSavingTime(StartDateReVise)
+                        Dim isDaylightSaving As Boolean = Tzi.IsDaylightSavingTime(StartDateReVise)
                         Dim isUnUsualWork As Boolean = False
 
                         ' Steps hour by hour from one hour after the start, stopping at the first
@@ -595,9 +595,9 @@ Module ModuleMC
                         ' takes about 2,200 steps.
                         Dim chkTime As Date = DateAdd(DateInterval.Hour, 1, StartDateReVise)
 
-                        While Tzi.IfDaylightSavingTime(chkTime) = isDaylightSaving And chkTime <= EndDateReVise
+                        While Tzi.IsDaylightSavingTime(chkTime) = isDaylightSaving And chkTime <= EndDateReVise
                             chkTime = DateAdd(DateInterval.Hour, 1, chkTime)
-                            If Not Tzi.IfDaylightSavingTime(chkTime) = isDaylightSaving Then isUnUsualWork = True
+                            If Not Tzi.IsDaylightSavingTime(chkTime) = isDaylightSaving Then isUnUsualWork = True
                         End While
 
                         ' With no transition inside, the window is shifted as a whole if it lies

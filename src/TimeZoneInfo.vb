@@ -31,7 +31,7 @@ Public Class TimeZoneInfo
     ''' <summary>
     ''' True when the given time on the clocks of this zone falls in daylight saving time.
     ''' </summary>
-    Public Function IfDaylightSavingTime(ByVal time As Date) As Boolean
+    Public Function IsDaylightSavingTime(ByVal time As Date) As Boolean
         Return _zone.IsDaylightSavingTime(Date.SpecifyKind(time, DateTimeKind.Unspecified))
     End Function
 
@@ -42,10 +42,10 @@ Public Class TimeZoneInfo
     Public Function GetDaylightChanges(ByVal year As Integer) As System.Globalization.DaylightTime
         Dim hour As New Date(year, 1, 1)
         Dim start As Date = hour, [end] As Date = hour
-        Dim inDaylight As Boolean = IfDaylightSavingTime(hour)
+        Dim inDaylight As Boolean = IsDaylightSavingTime(hour)
         Do While hour.Year = year
             hour = hour.AddHours(1)
-            If IfDaylightSavingTime(hour) <> inDaylight Then
+            If IsDaylightSavingTime(hour) <> inDaylight Then
                 inDaylight = Not inDaylight
                 If inDaylight Then start = hour Else [end] = hour
             End If
