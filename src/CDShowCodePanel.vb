@@ -369,12 +369,12 @@ Public Class CDShowCodePanel
     ''' month rule as the screen. Lines are separated by vbCr only.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim m_subject As String = ""
-        Dim m_body As String = "The Access Code to be used to access our property"
-        Dim m_att As String = ""
+        Dim m_sendTo As String = ""
+        Dim m_subject As String = "The Access Code to be used to access our property"
+        Dim m_body As String = ""
         Select Case ModuleMC.CodeN.CodeType()
             Case "0"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
                       & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our property address is " & Label6.Text _
                        & ". The Access Code is used to unlock the " & Label8.Text _
                       & "." & vbCr & vbCr & "Your Check-In time is on " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] at " & CodeN.ValidTimeFrom & ":00, and Check-Out time is on " & Format(DateAdd(DateInterval.DayOfYear, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y] at " & CodeN.ValidTimeTo & ":59." _
@@ -382,14 +382,14 @@ Public Class CDShowCodePanel
                       & vbCr & vbCr & TextBox1.Text
 
             Case "1"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
                       & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our property address is " & Label6.Text _
                       & ". The Access Code is used to unlock the " & Label8.Text _
                       & "." & vbCr & vbCr & "Your Check-In date is on " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y], and Check-Out date is on " & Format(DateAdd(DateInterval.DayOfYear, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y]." _
                      & vbCr & vbCr & "Following is the operation instruction about how to use the Access Code to unlock the lock." _
                      & vbCr & vbCr & TextBox1.Text
             Case "2"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
                          & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our property address is " & Label6.Text _
                          & ". The Access Code is used to unlock the " & Label8.Text _
                          & "." & vbCr & vbCr & "The Access Code valid date is from " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] to " & Format(DateAdd(DateInterval.DayOfYear, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y], and the daily valid time is " & CodeN.ValidTimeFrom & ":00  - " & CodeN.ValidTimeTo & ":59" _
@@ -397,7 +397,7 @@ Public Class CDShowCodePanel
                          & vbCr & vbCr & TextBox1.Text
 
             Case "3"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
                      & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our property address is " & Label6.Text _
                      & ". The Access Code is used to unlock the " & Label8.Text _
                      & "." & vbCr & vbCr & "The Access Code valid date is from " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] to " & Format(DateAdd(DateInterval.Month, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y], and the daily valid time is " & CodeN.ValidTimeFrom & ":00  - " & CodeN.ValidTimeTo & ":59" _
@@ -406,14 +406,14 @@ Public Class CDShowCodePanel
             ' Single-day types state one valid date and one-time use, and never include the
             ' warning.
             Case "4"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our property. Our property is protected by eRentalLock system. To access our property, you need the following Access Code:" _
                   & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our property address is " & Label6.Text _
                   & ". The Access Code is used to unlock the " & Label8.Text _
                   & "." & vbCr & vbCr & "The Access Code is valid on " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y], and can be used to unlock the lock once only." _
                   & vbCr & vbCr & "Following is the operation instruction about how to use the Access Code to unlock the lock." _
                   & vbCr & vbCr & TextBox1.Text
             Case "5"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our facility. Our facility is protected by eRentalLock system. To access our facility, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our facility. Our facility is protected by eRentalLock system. To access our facility, you need the following Access Code:" _
                          & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our facility address is " & Label6.Text _
                          & ". The Access Code is used to unlock the " & Label8.Text _
                          & "." & vbCr & vbCr & "The Access Code valid date is from " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] to " & Format(DateAdd(DateInterval.DayOfYear, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y], and the daily valid time is " & CodeN.ValidTimeFrom & ":00  - " & CodeN.ValidTimeTo & ":59" _
@@ -421,7 +421,7 @@ Public Class CDShowCodePanel
                          & vbCr & vbCr & TextBox1.Text
 
             Case "6"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our facility. Our facility is protected by eRentalLock system. To access our facility, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our facility. Our facility is protected by eRentalLock system. To access our facility, you need the following Access Code:" _
                          & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our facility address is " & Label6.Text _
                          & ". The Access Code is used to unlock the " & Label8.Text _
                          & "." & vbCr & vbCr & "The Access Code valid date is from " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] to " & Format(DateAdd(DateInterval.Month, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y], and the daily valid time is " & CodeN.ValidTimeFrom & ":00  - " & CodeN.ValidTimeTo & ":59" _
@@ -429,14 +429,14 @@ Public Class CDShowCodePanel
                          & vbCr & vbCr & TextBox1.Text
 
             Case "7"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our facility. Our facility is protected by eRentalLock system. To access our facility, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our facility. Our facility is protected by eRentalLock system. To access our facility, you need the following Access Code:" _
                   & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our facility address is " & Label6.Text _
                   & ". The Access Code is used to unlock the " & Label8.Text _
                   & "." & vbCr & vbCr & "The Access Code is valid on " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y], and can be used to unlock the lock once only." _
                   & vbCr & vbCr & "Following is the operation instruction about how to use the Access Code to unlock the lock." _
                   & vbCr & vbCr & TextBox1.Text
             Case "8"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our properties. Our properties are protected by eRentalLock system. To access our properties, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our properties. Our properties are protected by eRentalLock system. To access our properties, you need the following Access Code:" _
                       & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our properties address is " & Label6.Text _
                       & ". The Access Code is used to unlock all locks in " & Label8.Text & " group." _
                       & vbCr & vbCr & "The Access Code valid date is from " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] to " & Format(DateAdd(DateInterval.DayOfYear, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y], and the daily valid time is " & CodeN.ValidTimeFrom & ":00  - " & CodeN.ValidTimeTo & ":59" _
@@ -444,7 +444,7 @@ Public Class CDShowCodePanel
                       & vbCr & vbCr & TextBox1.Text
 
             Case "9"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our properties. Our properties are protected by eRentalLock system. To access our properties, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our properties. Our properties are protected by eRentalLock system. To access our properties, you need the following Access Code:" _
                       & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our properties address is " & Label6.Text _
                       & ". The Access Code is used to unlock all locks in " & Label8.Text & " group." _
                       & vbCr & vbCr & "The Access Code valid date is from " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y] to " & Format(DateAdd(DateInterval.Month, CodeN.NumberOfDaysOrMonths(), CodeN.StartDate()), "M\/d\/yyyy") & " [m/d/y], and the daily valid time is " & CodeN.ValidTimeFrom & ":00  - " & CodeN.ValidTimeTo & ":59" _
@@ -452,20 +452,20 @@ Public Class CDShowCodePanel
                       & vbCr & vbCr & TextBox1.Text
 
             Case "10"
-                m_att = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our properties. Our properties are protected by eRentalLock system. To access our properties, you need the following Access Code:" _
+                m_body = Label1.Text & " " & Label2.Text & vbCr & vbCr & "Welcome to our properties. Our properties are protected by eRentalLock system. To access our properties, you need the following Access Code:" _
                       & vbCr & vbCr & Label4.Text & vbCr & vbCr & "Our properties address is " & Label6.Text _
                       & ". The Access Code is used to unlock all locks in " & Label8.Text & " group." _
                       & vbCr & vbCr & "The Access Code is valid on " & Format(CodeN.StartDate(), "M\/d\/yyyy") & " [m/d/y], and can be used to unlock each lock once only." _
                       & vbCr & vbCr & "Following is the operation instruction about how to use the Access Code to unlock the lock." _
                       & vbCr & vbCr & TextBox1.Text
 
-            ' For an unknown type m_att stays empty, and CreateNewMail is still called with only
-            ' the subject and body.
+            ' For an unknown type m_body stays empty, and CreateNewMail is still called with only
+            ' the subject.
             Case Else
 
         End Select
         ' The result of CreateNewMail is not used.
-        If CreateNewMail(m_subject, m_body, m_att, {"", "", ""}) Then
+        If CreateNewMail(m_sendTo, m_subject, m_body, {"", "", ""}) Then
 
         End If
     End Sub
