@@ -113,15 +113,15 @@ Public Class CDNotesPanel
                 ' equals the bound rows.
                 For _Row As Integer = 0 To Me.DataGridView1.Rows.Count - 1
 
-                    Dim TzInfoArray As TimeZoneInfo
+                    Dim tziItem As TimeZoneInfo
                     ' When no id matches, Tzi keeps the zone of an earlier row.
-                    For Each TzInfoArray In timeZoneInfos
+                    For Each tziItem In timeZoneInfos
                         'Obtain the TimeZoneInfo that occurs in the array 
                         'with a matching id.
-                        If TzInfoArray.Id = Me.DataGridView1.Rows(_Row).Cells("Time Zone").Value.ToString Then
+                        If tziItem.Id = Me.DataGridView1.Rows(_Row).Cells("Time Zone").Value.ToString Then
                             'Assign the working TimeZoneInfo to the initialized working
                             'variable Tzi.
-                            Me.Tzi = TzInfoArray
+                            Me.Tzi = tziItem
                         End If
                     Next
 
@@ -492,7 +492,7 @@ Public Class CDNotesPanel
             Dim vFile As String = Me.OpenFileDialog1.FileName.ToString
             Me.FileBox.Text = vFile
 
-            Dim fnumb As Integer, vBuff() As Byte, vTmp1 As String, vTmp2 As String
+            Dim fnumb As Integer, vBuff() As Byte, vMasterCode1 As String, vMasterCode2 As String
             fnumb = FreeFile()
             FileOpen(fnumb, vFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
             ' The upper bound is LOF - 1, so an empty file gives an empty array.
@@ -504,14 +504,14 @@ Public Class CDNotesPanel
             ' "123456". The string is matched against Master Code. A file shorter than 8118 bytes
             ' throws in these two lines. The Catch then shows the error and leaves the grid and
             ' lock boxes as they were, but FileBox already shows the new path.
-            vTmp1 = vBuff(8096) & vBuff(8097) & vBuff(8098) & vBuff(8099) & vBuff(8100) & vBuff(8101)
-            vTmp2 = vBuff(8112) & vBuff(8113) & vBuff(8114) & vBuff(8115) & vBuff(8116) & vBuff(8117)
+            vMasterCode1 = vBuff(8096) & vBuff(8097) & vBuff(8098) & vBuff(8099) & vBuff(8100) & vBuff(8101)
+            vMasterCode2 = vBuff(8112) & vBuff(8113) & vBuff(8114) & vBuff(8115) & vBuff(8116) & vBuff(8117)
 
             Dim _datatable As DataTable
 
-            ' vTmp1 holds only digits, so it goes into the quoted literal without the Replace used
-            ' elsewhere.
-            Dim _cmd As String = "select [Site Address], [Lock Name] from LockInf WHERE [Master Code] = '" + vTmp1 + "' "
+            ' vMasterCode1 holds only digits, so it goes into the quoted literal without the Replace
+            ' used elsewhere.
+            Dim _cmd As String = "select [Site Address], [Lock Name] from LockInf WHERE [Master Code] = '" + vMasterCode1 + "' "
             _datatable = New DataTable
             ModuleForm.CreateDataTable(_cmd, "AddressInf", _datatable)
 
@@ -537,19 +537,19 @@ Public Class CDNotesPanel
 
             ' Codes are accepted for either of the two six-byte values, which are both built the
             ' same way.
-            _cmd = "select [Used For], [User Name], [Code] from CodeInf WHERE [Master Code] = '" + vTmp1 + "' OR [Master Code] = '" + vTmp2 + "'"
+            _cmd = "select [Used For], [User Name], [Code] from CodeInf WHERE [Master Code] = '" + vMasterCode1 + "' OR [Master Code] = '" + vMasterCode2 + "'"
             Dim _infDt As DataTable
             _infDt = New DataTable
             ModuleForm.CreateDataTable(_cmd, "CodeInf", _infDt)
 
-            Dim _testdt As New DataTable
+            Dim _eventdt As New DataTable
 
-            _testdt.Columns.Add("SN", GetType(String))
-            _testdt.Columns.Add("Used For", GetType(String))
-            _testdt.Columns.Add("User Name", GetType(String))
-            _testdt.Columns.Add("Access Code", GetType(String))
-            _testdt.Columns.Add("Event Type", GetType(String))
-            _testdt.Columns.Add("Event Time", GetType(String))
+            _eventdt.Columns.Add("SN", GetType(String))
+            _eventdt.Columns.Add("Used For", GetType(String))
+            _eventdt.Columns.Add("User Name", GetType(String))
+            _eventdt.Columns.Add("Access Code", GetType(String))
+            _eventdt.Columns.Add("Event Type", GetType(String))
+            _eventdt.Columns.Add("Event Time", GetType(String))
 
             Dim _index As Integer = 0
 
@@ -563,30 +563,30 @@ Public Class CDNotesPanel
                 ' compared with the Code column. Long keeps the multiply by 256 from overflowing
                 ' when the top byte is 128 or more. Record 999 ends at byte 7999, below the header
                 ' bytes read from 8080 up.
-                Dim _Records1 As Long = vBuff((8 * EventLogPtr))
-                _Records1 = _Records1 * 256 + vBuff((8 * EventLogPtr + 1))
-                _Records1 = _Records1 * 256 + vBuff((8 * EventLogPtr + 2))
-                _Records1 = _Records1 * 256 + vBuff((8 * EventLogPtr + 3))
-                Dim _Records2 As Long = vBuff((8 * EventLogPtr + 4))
-                _Records2 = _Records2 * 256 + vBuff((8 * EventLogPtr + 5))
-                _Records2 = _Records2 * 256 + vBuff((8 * EventLogPtr + 6))
-                _Records2 = _Records2 * 256 + vBuff((8 * EventLogPtr + 7))
+                Dim _EventFields As Long = vBuff((8 * EventLogPtr))
+                _EventFields = _EventFields * 256 + vBuff((8 * EventLogPtr + 1))
+                _EventFields = _EventFields * 256 + vBuff((8 * EventLogPtr + 2))
+                _EventFields = _EventFields * 256 + vBuff((8 * EventLogPtr + 3))
+                Dim _EventCode As Long = vBuff((8 * EventLogPtr + 4))
+                _EventCode = _EventCode * 256 + vBuff((8 * EventLogPtr + 5))
+                _EventCode = _EventCode * 256 + vBuff((8 * EventLogPtr + 6))
+                _EventCode = _EventCode * 256 + vBuff((8 * EventLogPtr + 7))
                 If EventLogPtr > 0 Then
                     EventLogPtr = EventLogPtr - 1
                 Else
                     EventLogPtr = 999
                 End If
-                Dim vTmp1_HEX4 As String = FormatStr(_Records2, 10)
-                Dim vTmp1_HEX32 As String = FormatStr(Dec2Bin(_Records1), 32)
+                Dim vAccessCode As String = FormatStr(_EventCode, 10)
+                Dim vEventBits As String = FormatStr(Dec2Bin(_EventFields), 32)
                 ' The Mid positions assume a 32-character bit string, most significant bit first:
                 ' type 4 bits, year-2000 8, month 4, day 5, hour 5, minute 6. For example, 0011
                 ' 00011000 0101 10001 01001 011110 gives type 3 on 5/17/2024 9:30.
-                Dim vUnlockingType As Integer = Bin2Dec(Mid(vTmp1_HEX32, 1, 4))
-                Dim _year As Integer = Bin2Dec(Mid(vTmp1_HEX32, 5, 8)) + 2000
-                Dim vMonth As Integer = Bin2Dec(Mid(vTmp1_HEX32, 13, 4))
-                Dim _day As Integer = Bin2Dec(Mid(vTmp1_HEX32, 17, 5))
-                Dim _hour As Integer = Bin2Dec(Mid(vTmp1_HEX32, 22, 5))
-                Dim _minute As Integer = Bin2Dec(Mid(vTmp1_HEX32, 27, 6))
+                Dim vUnlockingType As Integer = Bin2Dec(Mid(vEventBits, 1, 4))
+                Dim _year As Integer = Bin2Dec(Mid(vEventBits, 5, 8)) + 2000
+                Dim vMonth As Integer = Bin2Dec(Mid(vEventBits, 13, 4))
+                Dim _day As Integer = Bin2Dec(Mid(vEventBits, 17, 5))
+                Dim _hour As Integer = Bin2Dec(Mid(vEventBits, 22, 5))
+                Dim _minute As Integer = Bin2Dec(Mid(vEventBits, 27, 6))
                 Dim vValidTime As String = vMonth & "/" & _day & "/" & _year & " " & _hour & ":" & _minute
                 Dim vUnlockingType_str As String = ""
                 If vUnlockingType = 0 Then
@@ -609,28 +609,28 @@ Public Class CDNotesPanel
                 ' number.
                 If vUnlockingType = 0 Or vUnlockingType = 1 Or vUnlockingType = 3 Or vUnlockingType = 4 Then
                     If _infDt.Rows.Count >= 1 Then
-                        Dim _Boolean As Boolean = False
+                        Dim _found As Boolean = False
                         For i_code As Integer = 0 To _infDt.Rows.Count - 1
                             ' Every matching CodeInf row adds its own event row, so a code stored
                             ' more than once produces repeated event lines.
-                            If _infDt.Rows(i_code).Item("Code") = vTmp1_HEX4 Then
-                                _testdt.Rows.Add(_index, _infDt.Rows(i_code).Item("Used For"), _infDt.Rows(i_code).Item("User Name"), _infDt.Rows(i_code).Item("Code"), vUnlockingType_str, vValidTime)
-                                _Boolean = True
+                            If _infDt.Rows(i_code).Item("Code") = vAccessCode Then
+                                _eventdt.Rows.Add(_index, _infDt.Rows(i_code).Item("Used For"), _infDt.Rows(i_code).Item("User Name"), _infDt.Rows(i_code).Item("Code"), vUnlockingType_str, vValidTime)
+                                _found = True
                             End If
                         Next
-                        If _Boolean = False Then
-                            _testdt.Rows.Add(_index, "N/A", "N/A", vTmp1_HEX4, vUnlockingType_str, vValidTime)
+                        If _found = False Then
+                            _eventdt.Rows.Add(_index, "N/A", "N/A", vAccessCode, vUnlockingType_str, vValidTime)
                         End If
                     Else
-                        _testdt.Rows.Add(_index, "N/A", "N/A", vTmp1_HEX4, vUnlockingType_str, vValidTime)
+                        _eventdt.Rows.Add(_index, "N/A", "N/A", vAccessCode, vUnlockingType_str, vValidTime)
                     End If
                 ElseIf vUnlockingType = 2 Or vUnlockingType = 5 Or vUnlockingType = 6 Then
-                    _testdt.Rows.Add(_index, "", "", "", vUnlockingType_str, vValidTime)
+                    _eventdt.Rows.Add(_index, "", "", "", vUnlockingType_str, vValidTime)
                 End If
                 _index = _index + 1
             Loop While _index <= 999
 
-            Me.DataGridView2.DataSource = _testdt
+            Me.DataGridView2.DataSource = _eventdt
             Me.DataGridView2.Font = New Font("Tahoma", 9)
             Me.DataGridView2.Columns("SN").Width = 39
             Me.DataGridView2.Columns("Used For").Width = 100
@@ -640,7 +640,7 @@ Public Class CDNotesPanel
             Me.DataGridView2.Columns("Event Time").Width = 160
             _infDt.Dispose()
 
-            _testdt.Dispose()
+            _eventdt.Dispose()
 
             Me.DataGridView2.Focus()
 
