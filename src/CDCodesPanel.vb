@@ -70,36 +70,36 @@ Partial Class CDCodesPanel
                 ' The site list comes from a distinct query, so each site is added to a picker at
                 ' most once.
                 For i = 0 To dtblSiteAdd.Rows.Count - 1
-                    Dim frd As Boolean = False
+                    Dim found As Boolean = False
                     For j = 0 To dtblLock.Rows.Count - 1
                         ' "And" evaluates both sides for every row. Once one lock at the site
-                        ' matches, frd stays True for the rest of the scan.
+                        ' matches, found stays True for the rest of the scan.
                         If dtblSiteAdd.Rows(i).Item("Site Address") = dtblLock.Rows(j).Item("Site Address") And dtblLock.Rows(j).Item("Used On") = 0 Then
-                            frd = True
+                            found = True
                         End If
                     Next
                     ' ComboBox2 and ComboBox4 both list sites that have at least one lock with
                     ' Used On 0. ComboBox6 takes Used On 1, and ComboBox8 takes Used On 2.
-                    If frd = True Then
+                    If found = True Then
                         ComboBox2.Items.Add(dtblSiteAdd.Rows(i).Item("Site Address"))
                         ComboBox4.Items.Add(dtblSiteAdd.Rows(i).Item("Site Address"))
                     End If
-                    frd = False
+                    found = False
                     For j = 0 To dtblLock.Rows.Count - 1
                         If dtblSiteAdd.Rows(i).Item("Site Address") = dtblLock.Rows(j).Item("Site Address") And dtblLock.Rows(j).Item("Used On") = 1 Then
-                            frd = True
+                            found = True
                         End If
                     Next
-                    If frd = True Then
+                    If found = True Then
                         ComboBox6.Items.Add(dtblSiteAdd.Rows(i).Item("Site Address"))
                     End If
-                    frd = False
+                    found = False
                     For j = 0 To dtblLock.Rows.Count - 1
                         If dtblSiteAdd.Rows(i).Item("Site Address") = dtblLock.Rows(j).Item("Site Address") And dtblLock.Rows(j).Item("Used On") = 2 Then
-                            frd = True
+                            found = True
                         End If
                     Next
-                    If frd = True Then
+                    If found = True Then
                         ComboBox8.Items.Add(dtblSiteAdd.Rows(i).Item("Site Address"))
                     End If
                 Next
@@ -139,18 +139,18 @@ Partial Class CDCodesPanel
             DataGridView1.Columns("Check Out").Width = 120
             DataGridView1.Columns("Guest").Width = 75
 
-            Dim stime8 As Date
-            Dim etime8 As Date
+            Dim stime As Date
+            Dim etime As Date
             DataGridView1.Rows.Clear()
             If dtbl.Rows.Count > 0 Then
                 For i = 0 To dtbl.Rows.Count - 1
                     ' A stay ends on its End Date at ValidTimeTo with ":59" appended; the start
                     ' below gets ":00".
-                    etime8 = CDate("#" & dtbl.Rows(i).Item("End Date").ToShortDateString & " " & dtbl.Rows(i).Item("ValidTimeTo").ToString & ":59#")
+                    etime = CDate("#" & dtbl.Rows(i).Item("End Date").ToShortDateString & " " & dtbl.Rows(i).Item("ValidTimeTo").ToString & ":59#")
                     ' A stay is listed until its end time has passed.
-                    If DateDiff(DateInterval.Second, etime8, Now) < 0 Then
-                        stime8 = CDate("#" & dtbl.Rows(i).Item("Start Date").ToShortDateString & " " & dtbl.Rows(i).Item("ValidTimeFrom").ToString & ":00#")
-                        DataGridView1.Rows.Add(New String() {Format(stime8, "M\/d\/yyyy H:mm"), Format(etime8, "M\/d\/yyyy H:mm"), CStr(dtbl.Rows(i).Item("User Name"))})
+                    If DateDiff(DateInterval.Second, etime, Now) < 0 Then
+                        stime = CDate("#" & dtbl.Rows(i).Item("Start Date").ToShortDateString & " " & dtbl.Rows(i).Item("ValidTimeFrom").ToString & ":00#")
+                        DataGridView1.Rows.Add(New String() {Format(stime, "M\/d\/yyyy H:mm"), Format(etime, "M\/d\/yyyy H:mm"), CStr(dtbl.Rows(i).Item("User Name"))})
                     End If
                 Next
             End If

@@ -443,7 +443,7 @@ Public Class FormMain
     Private PrvEvent As Integer
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
-            Dim CIT As Integer
+            Dim IdleTime As Integer
             ' cbSize must hold the structure size before the call: 8 bytes, for two Integers.
             mEvent.cbSize = Len(mEvent)
             GetLastInputInfo(mEvent)
@@ -460,9 +460,9 @@ Public Class FormMain
                 ' after 1,300,500.
                 ' The tick count wraps past Integer's range after 24.9 days of uptime, so the
                 ' difference is taken in Long and kept to 32 bits, as the count itself is.
-                CIT = (CLng(GetTickCount) - StopTime) And &HFFFFFFFFL
+                IdleTime = (CLng(GetTickCount) - StopTime) And &HFFFFFFFFL
                 ' 300000 ms is five minutes.
-                If CIT >= 300000 Then
+                If IdleTime >= 300000 Then
                     ' PerformClick runs the same logout handler as the menu item.
                     ToolStripMenuItem20.PerformClick()
                 End If
