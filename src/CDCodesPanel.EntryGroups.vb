@@ -680,7 +680,7 @@ Partial Public Class CDCodesPanel
     End Sub
 
     ''' <summary>
-    ''' Shows the new code in CDShowCodePanel. With _showcodestye False, its Back button returns to
+    ''' Shows the new code in CDShowCodePanel. With _showcodestyle False, its Back button returns to
     ''' this panel.
     ''' </summary>
     Private Sub ShowPWP()
@@ -692,7 +692,7 @@ Partial Public Class CDCodesPanel
                 temp.Dock = DockStyle.Fill
                 FormMain.SplitContainer1.Panel2.Controls.Add(temp)
             End If
-            _showcodestye = False
+            _showcodestyle = False
             FormMain._CurrentControl.Visible = False
             temp.Visible = True
             FormMain._CurrentControl = temp

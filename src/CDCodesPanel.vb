@@ -33,13 +33,13 @@ Partial Class CDCodesPanel
     Friend WithEvents Label35 As System.Windows.Forms.Label
     Friend WithEvents Label34 As System.Windows.Forms.Label
 
-    Private bWasLongin As Boolean = False
+    Private bWasLogin As Boolean = False
 
     ''' <summary>
-    ''' Both branches return True, so this panel never blocks navigation, whatever bWasLongin holds.
+    ''' Both branches return True, so this panel never blocks navigation, whatever bWasLogin holds.
     ''' </summary>
     Public Function CanNavigate() As Boolean Implements ModuleForm.IPanelNavigating.CanNavigate
-        If bWasLongin = False Then
+        If bWasLogin = False Then
             Return True
         Else
             Return True

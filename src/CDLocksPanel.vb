@@ -3,7 +3,7 @@ Public Class CDLocksPanel
     ''' <summary>
     ''' Read only by CanNavigate.
     ''' </summary>
-    Private bWasLongin As Boolean = False
+    Private bWasLogin As Boolean = False
     ''' <summary>
     ''' Master Code visibility flags: _DisplayKeyCode for DataGridView1, _DisplayKeyCode1 for
     ''' DataGridView3 and _DisplayKeyCode2 for DataGridView2.
@@ -15,7 +15,7 @@ Public Class CDLocksPanel
     ''' Both branches return True, so this panel never blocks navigation away.
     ''' </summary>
     Public Function CanNavigate() As Boolean Implements ModuleForm.IPanelNavigating.CanNavigate
-        If (bWasLongin = False) Then
+        If (bWasLogin = False) Then
             Return True
         Else
             Return True

@@ -36,7 +36,7 @@ Public Class CDLoginPanel
             ElseIf ReadUserPW(TextBox1.Text.Trim) <> ModuleRC4.SetP(TextBox2.Text) Then
                 MessageBox.Show("The user name or password is incorrect!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Else
-                ModuleForm._LoginStatues = True
+                ModuleForm._LoginStatus = True
                 FormMain.RefreshMenu(True)
                 ' The idle timer logs out after five minutes without input.
                 FormMain.Timer1.Enabled = True

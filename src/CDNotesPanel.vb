@@ -5,7 +5,7 @@
 Public Class CDNotesPanel
     Implements ModuleForm.IPanelNavigating
 
-    Private bWasLongin As Boolean = False
+    Private bWasLogin As Boolean = False
     Private _LockN As String
     Private _SiteL As String
     Private _tzi As TimeZoneInfo
@@ -27,7 +27,7 @@ Public Class CDNotesPanel
 
 
     Public Function CanNavigate() As Boolean Implements ModuleForm.IPanelNavigating.CanNavigate
-        If Not bWasLongin Then
+        If Not bWasLogin Then
             Return True
         Else
 
@@ -380,7 +380,7 @@ Public Class CDNotesPanel
                 temp.Dock = DockStyle.Fill
                 FormMain.SplitContainer1.Panel2.Controls.Add(temp)
             End If
-            _showcodestye = True
+            _showcodestyle = True
             ' The current panel is hidden before the new one is shown and recorded as current.
             FormMain._CurrentControl.Visible = False
             temp.Visible = True

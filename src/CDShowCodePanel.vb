@@ -485,7 +485,7 @@ Public Class CDShowCodePanel
     End Sub
 
     ''' <summary>
-    ''' Returns to the notes panel or the codes panel depending on _showcodestye. The panels are
+    ''' Returns to the notes panel or the codes panel depending on _showcodestyle. The panels are
     ''' looked up by control name in FormMain's right-hand split panel, so those names must match
     ''' exactly. If the name is not found, Item returns Nothing, the Visible call throws and is
     ''' swallowed, and this panel stays hidden.
@@ -495,7 +495,7 @@ Public Class CDShowCodePanel
             ' This panel is hidden before the target panel is shown, so only one panel is visible
             ' at a time.
             Me.Visible = False
-            If _showcodestye = True Then
+            If _showcodestyle = True Then
                 FormMain._CurrentControl = FormMain.SplitContainer1.Panel2.Controls.Item("CDNotesPanel")
             Else
                 FormMain._CurrentControl = FormMain.SplitContainer1.Panel2.Controls.Item("CDCodesPanel")

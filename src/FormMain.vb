@@ -103,7 +103,7 @@ Public Class FormMain
                 Select Case _selectedTag
                     Case "CDLoginPanel"
                         _selectedControl = New CDChangePWPanel()
-                        _selectedControl.Tag = "CDChangePWPPanel"
+                        _selectedControl.Tag = "CDChangePWPanel"
                     Case "CDLocksPanel"
                         _selectedControl = New CDLocksPanel()
                         _selectedControl.Tag = "CDLocksPanel"
@@ -401,7 +401,7 @@ Public Class FormMain
             _selectedControl.Visible = True
             Me._CurrentClickedButton.Checked = True
             Me._CurrentControl = _selectedControl
-            ModuleForm._LoginStatues = False
+            ModuleForm._LoginStatus = False
             RefreshMenu(False)
             Timer1.Enabled = False
         Catch ex As Exception

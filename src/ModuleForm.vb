@@ -6,8 +6,8 @@ Imports JRO
 Module ModuleForm
     Public IniPath As String = Application.StartupPath & "\eRL.ini"
 
-    Public _LoginStatues As Boolean
-    Public _showcodestye As Boolean
+    Public _LoginStatus As Boolean
+    Public _showcodestyle As Boolean
     Public _codepaneltype As Integer
     Public _ALPanelTag As Integer
 
