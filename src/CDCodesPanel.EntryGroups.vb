@@ -421,8 +421,7 @@ Partial Public Class CDCodesPanel
                 End If
                 ' A False result shows nothing here. _bHaveSameCode is cleared only after its
                 ' warning; nothing else in this panel resets it.
-                Dim _b As Boolean = MakeCode()
-                If _b = True Then
+                If MakeCode() Then
                     If _bHaveSameCode Then
                         MessageBox.Show("Same access time schedule as other user. Please set different access time schedule and try again.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         DateTimePicker4.Focus()
@@ -461,7 +460,6 @@ Partial Public Class CDCodesPanel
                 CodeN.LockName = ComboBox3.Text
                 CodeN.SiteLocation = ComboBox4.Text
                 CodeN.StartDate = DateTimePicker5.Value.Date
-                Dim tzInfoArr() As TimeZoneInfo = TimeZoneInfo.GetTimeZones
                 Dim sSQL As String = "SELECT * FROM LockInf WHERE [Lock Name]='" & Replace(CodeN.LockName, "'", "''") & "' AND [Site Address]='" & Replace(CodeN.SiteLocation, "'", "''") & "'"
                 Dim tmpDT As New DataTable
                 CreateDataTable(sSQL, "LockInf", tmpDT)
@@ -495,8 +493,7 @@ Partial Public Class CDCodesPanel
                     ' "2" is the day-ranged code and "3" the monthly code.
                     CodeN.CodeType = IIf(RadioButton3.Checked, "2", "3").ToString
                 End If
-                Dim _b As Boolean = MakeCode()
-                If _b = True Then
+                If MakeCode() Then
                     If _bHaveSameCode Then
                         MessageBox.Show("Same access time schedule as other user. Please set different access time schedule and try again.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         DateTimePicker7.Focus()
@@ -577,8 +574,7 @@ Partial Public Class CDCodesPanel
                     CodeN.ValidTimeTo = IIf(CheckBox2.Checked, "23", DateTimePicker10.Value.Hour.ToString).ToString
                     CodeN.CodeType = IIf(RadioButton6.Checked, "5", "6").ToString
                 End If
-                Dim _b As Boolean = MakeCode()
-                If _b = True Then
+                If MakeCode() Then
                     If _bHaveSameCode Then
                         MessageBox.Show("Same access time schedule as other user. Please set different access time schedule and try again.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         DateTimePicker10.Focus()
@@ -634,8 +630,7 @@ Partial Public Class CDCodesPanel
                     CodeN.ValidTimeTo = IIf(CheckBox3.Checked, "23", DateTimePicker15.Value.Hour.ToString).ToString
                     CodeN.CodeType = IIf(RadioButton11.Checked, "8", "9").ToString
                 End If
-                Dim _b As Boolean = MakeCode()
-                If _b = True Then
+                If MakeCode() Then
                     If _bHaveSameCode Then
                         MessageBox.Show("Same access time schedule as other user. Please set different access time schedule and try again.", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         DateTimePicker15.Focus()
