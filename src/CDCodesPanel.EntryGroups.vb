@@ -390,8 +390,8 @@ Partial Public Class CDCodesPanel
                 CodeN.LockName = ComboBox1.Text
                 CodeN.SiteLocation = ComboBox2.Text
                 CodeN.StartDate = DateTimePicker1.Value.Date
-                ' Sent as text in days. 1 Mar to 15 Mar gives "14", and a same-day code gives "0".
-                CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker1.Value.Date, DateTimePicker2.Value.Date).ToString
+                ' In days. 1 Mar to 15 Mar gives 14, and a same-day code gives 0.
+                CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker1.Value.Date, DateTimePicker2.Value.Date)
                 ' IIf returns Object, hence ToString. "0" is the ranged code with daily hours; "1"
                 ' is the longer full-day code.
                 CodeN.CodeType = IIf(RadioButton1.Checked, "0", "1").ToString
@@ -474,9 +474,9 @@ Partial Public Class CDCodesPanel
                     ' Days for the ranged code, months otherwise. DateDiff in months counts
                     ' calendar month changes only, so 31 Jan to 1 Feb gives 1 and 1 Jan to 31 Jan
                     ' gives 0.
-                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker5.Value.Date, DateTimePicker11.Value.Date).ToString
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker5.Value.Date, DateTimePicker11.Value.Date)
                 Else
-                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker5.Value.Date, DateTimePicker11.Value.Date).ToString
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker5.Value.Date, DateTimePicker11.Value.Date)
                 End If
                 If RadioButton5.Checked Then
                     ' The valid-date code always goes out as type 4 with marking 25 and the full
@@ -560,9 +560,9 @@ Partial Public Class CDCodesPanel
                 CodeN.StartDate = DateTimePicker8.Value.Date
                 ReadLockModelAndTimeZone()
                 If RadioButton6.Checked Then
-                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date).ToString
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date)
                 Else
-                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date).ToString
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker8.Value.Date, DateTimePicker12.Value.Date)
                 End If
                 If RadioButton8.Checked Then
                     CodeN.CodeType = "7"
@@ -616,9 +616,9 @@ Partial Public Class CDCodesPanel
                 CodeN.StartDate = DateTimePicker14.Value.Date
                 ReadLockModelAndTimeZone()
                 If RadioButton11.Checked Then
-                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date).ToString
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date)
                 Else
-                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date).ToString
+                    CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, DateTimePicker14.Value.Date, DateTimePicker13.Value.Date)
                 End If
                 If RadioButton9.Checked Then
                     CodeN.CodeType = "10"

@@ -345,11 +345,11 @@ Public Class CDNotesPanel
                     ' count month boundaries, so 1/31 to 3/1 gives 2. Any other type gives 0.
                     Select Case CodeN.CodeType
                         Case "0", "1", "2", "5", "8"
-                            CodeN.NumberOfDaysOrMonths = (DateDiff(DateInterval.DayOfYear, CodeN.StartDate.Date, _endDate.Date)).ToString
+                            CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.DayOfYear, CodeN.StartDate.Date, _endDate.Date)
                         Case "3", "6", "9"
-                            CodeN.NumberOfDaysOrMonths = (DateDiff(DateInterval.Month, CodeN.StartDate.Date, _endDate.Date)).ToString
+                            CodeN.NumberOfDaysOrMonths = DateDiff(DateInterval.Month, CodeN.StartDate.Date, _endDate.Date)
                         Case Else
-                            CodeN.NumberOfDaysOrMonths = "0"
+                            CodeN.NumberOfDaysOrMonths = 0
                     End Select
                     ShowHistoryPWP()
                 End If
