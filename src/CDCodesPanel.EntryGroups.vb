@@ -63,7 +63,7 @@ Partial Public Class CDCodesPanel
                 Label35.Visible = True
                 ' DateTimePicker moves its Value into a new Min/Max range, so an end date picked
                 ' earlier is pulled to the nearest bound. MinDate drops first, as in RadioButton3.
-                DateTimePicker2.MinDate = CDate("#1753-1-1#")
+                DateTimePicker2.MinDate = DateTimePicker.MinimumDateTime
                 DateTimePicker2.MaxDate = DateAdd(DateInterval.DayOfYear, 31, DateTimePicker1.Value)
                 DateTimePicker2.MinDate = DateTimePicker1.Value
             End If
@@ -100,7 +100,7 @@ Partial Public Class CDCodesPanel
                 ' MinDate drops to the lowest date the control allows first. Otherwise a new
                 ' MaxDate below the old MinDate would throw, and the Catch would skip the rest of
                 ' this setup.
-                DateTimePicker11.MinDate = CDate("#1753-1-1#")
+                DateTimePicker11.MinDate = DateTimePicker.MinimumDateTime
                 ' Up to 31 days from the start date. A start of 10 Jan allows 10 Jan to 10 Feb.
                 DateTimePicker11.MaxDate = DateAdd(DateInterval.DayOfYear, 31, DateTimePicker5.Value)
                 DateTimePicker11.MinDate = DateTimePicker5.Value
@@ -123,7 +123,7 @@ Partial Public Class CDCodesPanel
         Try
             If RadioButton4.Checked Then
                 Label14.Text = "Start Date"
-                DateTimePicker11.MinDate = CDate("#1753-1-1#")
+                DateTimePicker11.MinDate = DateTimePicker.MinimumDateTime
                 ' 1 to 24 months from the start. DateAdd by months keeps the day but caps it at
                 ' the month end, so a start of 31 Jan gives a minimum of 28 or 29 Feb.
                 DateTimePicker11.MaxDate = DateAdd(DateInterval.Month, 24, DateTimePicker5.Value)
@@ -186,7 +186,7 @@ Partial Public Class CDCodesPanel
         Try
             If RadioButton6.Checked Then
                 Label20.Text = "Start Date"
-                DateTimePicker12.MinDate = CDate("#1753-1-1#")
+                DateTimePicker12.MinDate = DateTimePicker.MinimumDateTime
                 DateTimePicker12.MaxDate = DateAdd(DateInterval.DayOfYear, 31, DateTimePicker8.Value)
                 DateTimePicker12.MinDate = DateTimePicker8.Value
                 DateTimePicker12.Value = DateTimePicker8.Value
@@ -208,7 +208,7 @@ Partial Public Class CDCodesPanel
         Try
             If RadioButton7.Checked Then
                 Label20.Text = "Start Date"
-                DateTimePicker12.MinDate = CDate("#1753-1-1#")
+                DateTimePicker12.MinDate = DateTimePicker.MinimumDateTime
                 DateTimePicker12.MaxDate = DateAdd(DateInterval.Month, 24, DateTimePicker8.Value)
                 DateTimePicker12.MinDate = DateAdd(DateInterval.Month, 1, DateTimePicker8.Value)
                 Label21.Visible = True
@@ -261,7 +261,7 @@ Partial Public Class CDCodesPanel
         Try
             If RadioButton11.Checked Then
                 Label29.Text = "Start Date"
-                DateTimePicker13.MinDate = CDate("#1753-1-1#")
+                DateTimePicker13.MinDate = DateTimePicker.MinimumDateTime
                 DateTimePicker13.MaxDate = DateAdd(DateInterval.DayOfYear, 31, DateTimePicker14.Value)
                 DateTimePicker13.MinDate = DateTimePicker14.Value
                 DateTimePicker13.Value = DateTimePicker14.Value
@@ -283,7 +283,7 @@ Partial Public Class CDCodesPanel
         Try
             If RadioButton10.Checked Then
                 Label29.Text = "Start Date"
-                DateTimePicker13.MinDate = CDate("#1753-1-1#")
+                DateTimePicker13.MinDate = DateTimePicker.MinimumDateTime
                 DateTimePicker13.MaxDate = DateAdd(DateInterval.Month, 24, DateTimePicker14.Value)
                 DateTimePicker13.MinDate = DateAdd(DateInterval.Month, 1, DateTimePicker14.Value)
                 Label28.Visible = True

@@ -275,7 +275,7 @@ Public Class CDLocksPanel
 
 
                 If _count > 0 Then
-                    Dim Result As DialogResult = MessageBox.Show("Warning: All history codes for the selected lock will be removed. " & Chr(13) & "Are you sure you want to delete the selected lock?", "Information", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+                    Dim Result As DialogResult = MessageBox.Show("Warning: All history codes for the selected lock will be removed. " & vbCr & "Are you sure you want to delete the selected lock?", "Information", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
                     If Result = DialogResult.Yes Then
 
@@ -304,7 +304,7 @@ Public Class CDLocksPanel
 
 
                 If _count > 0 Then
-                    Dim Result As DialogResult = MessageBox.Show("Warning: All history codes for the selected lock will be removed. " & Chr(13) & "Are you sure you want to delete the selected lock?", "Information", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+                    Dim Result As DialogResult = MessageBox.Show("Warning: All history codes for the selected lock will be removed. " & vbCr & "Are you sure you want to delete the selected lock?", "Information", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
                     If Result = DialogResult.Yes Then
 
@@ -333,7 +333,7 @@ Public Class CDLocksPanel
                     ' The "No Group" row is built only in memory and has no record, so it can
                     ' never be deleted or edited.
                     If Not Trim(DataGridView2.SelectedRows(0).Cells("Site Address").Value.ToString) = "No Group" Then
-                        Dim Result As DialogResult = MessageBox.Show("Warning: All history codes for the selected group will be removed. " & Chr(13) & "Are you sure you want to delete the selected group?", "Information", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
+                        Dim Result As DialogResult = MessageBox.Show("Warning: All history codes for the selected group will be removed. " & vbCr & "Are you sure you want to delete the selected group?", "Information", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 
                         If Result = DialogResult.Yes Then
 
