@@ -174,7 +174,7 @@ Module ModuleForm
         Try
             Dim SqlSelect As String
             Dim dtBattery As DataTable
-            Dim Over24m As Boolean
+            Dim BatteryDue As Boolean
             Dim BatteryDate As Date
 
             SqlSelect = "select [Battery Start Date], [Group ID], [Lock Model] from LockInf"
@@ -183,7 +183,7 @@ Module ModuleForm
             ' shown.
             CreateDataTable(SqlSelect, "LockBattery", dtBattery)
             If dtBattery.Rows.Count > 0 Then
-                Over24m = False
+                BatteryDue = False
                 For i As Integer = 0 To dtBattery.Rows.Count - 1
                     ' A lock without a start date can't be judged and is passed over.
                     If IsDBNull(dtBattery.Rows(i).Item("Battery Start Date")) Then Continue For
@@ -193,17 +193,17 @@ Module ModuleForm
                         ' DateDiff by month counts calendar month boundaries, so Jan 31 to Feb 1
                         ' already counts as 1 month.
                         If (DateDiff(DateInterval.Month, BatteryDate, Now) >= 24 And dtBattery.Rows(i).Item("Lock Model") <> 2) Then
-                            Over24m = True
+                            BatteryDue = True
                             ' One overdue lock is enough to show the warning, so the scan stops at
                             ' the first one.
                             Exit For
                         ElseIf (DateDiff(DateInterval.Month, BatteryDate, Now) >= 12 And dtBattery.Rows(i).Item("Lock Model") = 2) Then
-                            Over24m = True
+                            BatteryDue = True
                             Exit For
                         End If
                     End If
                 Next
-                If Over24m = True Then
+                If BatteryDue = True Then
                     FormClueBatteries.Show()
                 End If
             End If

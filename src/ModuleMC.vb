@@ -475,8 +475,8 @@ Module ModuleMC
             Next
 
             ' The changes are taken for the current year, not the start date's year.
-            Dim blChanges As System.Globalization.DaylightTime = Tzi.GetDaylightChanges(Now.Year)
-            If blChanges.Start = blChanges.End Then
+            Dim yearChanges As System.Globalization.DaylightTime = Tzi.GetDaylightChanges(Now.Year)
+            If yearChanges.Start = yearChanges.End Then
                 StartDate = CodeN.StartDate
                 ValidTimeFrom = CodeN.ValidTimeFrom
                 ValidTimeTO = CodeN.ValidTimeTo
@@ -588,7 +588,7 @@ Module ModuleMC
                         Dim beforeChanges As System.Globalization.DaylightTime = Tzi.GetDaylightChanges(StartDateReVise.Year)
                         Dim afterChanges As System.Globalization.DaylightTime = Tzi.GetDaylightChanges(EndDateReVise.Year)
                         Dim isDaylightSaving As Boolean = Tzi.IsDaylightSavingTime(StartDateReVise)
-                        Dim isUnUsualWork As Boolean = False
+                        Dim isChangeInWindow As Boolean = False
 
                         ' Steps hour by hour from one hour after the start, stopping at the first
                         ' change of daylight saving state or at the end. A three-month window
@@ -597,12 +597,12 @@ Module ModuleMC
 
                         While Tzi.IsDaylightSavingTime(chkTime) = isDaylightSaving And chkTime <= EndDateReVise
                             chkTime = DateAdd(DateInterval.Hour, 1, chkTime)
-                            If Not Tzi.IsDaylightSavingTime(chkTime) = isDaylightSaving Then isUnUsualWork = True
+                            If Not Tzi.IsDaylightSavingTime(chkTime) = isDaylightSaving Then isChangeInWindow = True
                         End While
 
                         ' With no transition inside, the window is shifted as a whole if it lies
                         ' in daylight saving time and is left alone otherwise.
-                        If Not isUnUsualWork Then
+                        If Not isChangeInWindow Then
                             If isDaylightSaving Then
                                 StartDateReVise = DateAdd(DateInterval.Hour, -1, StartDateReVise)
                                 StartDate = StartDateReVise.Date
