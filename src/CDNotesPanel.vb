@@ -325,8 +325,8 @@ Public Class CDNotesPanel
         Try
             If Me.DataGridView1.Rows.Count > 0 Then
                 ' Only the first selected row is used.
-                Dim x As Integer = Me.DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
-                If x > 0 Then
+                Dim _count As Integer = Me.DataGridView1.Rows.GetRowCount(DataGridViewElementStates.Selected)
+                If _count > 0 Then
 
                     CodeN.SiteLocation = Trim(Me.DataGridView1.SelectedRows(0).Cells("Site Address").Value.ToString)
                     CodeN.LockName = Trim(Me.DataGridView1.SelectedRows(0).Cells("Lock Name").Value.ToString)
